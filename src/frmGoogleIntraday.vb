@@ -1,0 +1,361 @@
+#Region "Using statements"
+
+Imports System.Text
+Imports System.Net
+Imports System.Threading
+Imports System.IO
+
+
+#End Region
+
+
+Public Class frmGoogleIntraday
+
+    Private Function CreateColumnFormatString() As String
+        Dim vColumnFormatString As New StringBuilder
+
+        AppendColumnName(AppSettings.GetInstance.iColumn1, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn2, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn3, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn4, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn5, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn6, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn7, vColumnFormatString)
+        AppendColumnName(AppSettings.GetInstance.iColumn8, vColumnFormatString)
+
+        If vColumnFormatString.Length = 0 Then
+            Return String.Empty
+        End If
+
+        ' This drops only the last character, the trailing delimiter, so a delimiter longer than
+        ' one character leaves its remainder at the end of each line. For columns 0 and 3 with
+        ' ",", the result is "{0},{2}".
+        Return (vColumnFormatString.ToString.Substring(0, (vColumnFormatString.Length - 1)))
+    End Function
+
+    ''' <summary>
+    ''' Each code maps to a String.Format argument index in DESC: 0 symbol, 1 bar DateTime, 2 close,
+    ''' 3 open, 4 high, 5 low, 6 volume. Codes 1 and 2 both use {1}, with the date and time format
+    ''' respectively. Any other code adds nothing.
+    ''' </summary>
+    Private Sub AppendColumnName(ByVal iColumn As Integer, ByVal sb As StringBuilder)
+        If iColumn = 0 Then
+            sb.Append("{0}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 1 Then
+            sb.Append("{1:" & AppSettings.GetInstance.iDateFormatString & "}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 2 Then
+            sb.Append("{1:" & AppSettings.GetInstance.iTimeFormatString & "}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 3 Then
+            sb.Append("{2}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 4 Then
+            sb.Append("{3}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 5 Then
+            sb.Append("{4}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 6 Then
+            sb.Append("{5}" & AppSettings.GetInstance.iDelimiter)
+        ElseIf iColumn = 7 Then
+            sb.Append("{6}" & AppSettings.GetInstance.iDelimiter)
+        End If
+    End Sub
+
+    Private Sub btnGoogleIntraDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGoogleIntraDownload.Click
+        If btnGoogleIntraDownload.Text = "Start" Then
+
+            If System.IO.File.Exists(Application.StartupPath & "\SymbolDirectory\NSEList.txt") = False Then
+                MsgBox("Symbol Directory Not Found")
+                Exit Sub
+            End If
+
+            Dim GoogleFinance As New GoogleFinanceData
+
+            GoogleFinance.AppendHeader = AppSettings.GetInstance.iAppendHeader
+            GoogleFinance.OutputDirectory = AppSettings.GetInstance.GoogleIntraPath
+            GoogleFinance.FileExtention = AppSettings.GetInstance.iFileExtention
+            GoogleFinance.FilterData = AppSettings.GetInstance.iFilterData
+            GoogleFinance.FilterDataTime = AppSettings.GetInstance.iFilterDataTime
+            GoogleFinance.ColumnFormatString = CreateColumnFormatString()
+            GoogleFinance.iHeaderString = AppSettings.GetInstance.iHeaderString
+            ' Item index 0 is "1 Day", so the index plus one gives the day count.
+            GoogleFinance.Days = cbGoogleIntraDays.SelectedIndex + 1
+
+            If GoogleFinance.ColumnFormatString = String.Empty Then
+                MsgBox("Please at least have one column selected in the options before running this selection.")
+                Exit Sub
+            End If
+
+            If GoogleFinance.OutputDirectory = String.Empty Then
+                MsgBox("Please specify a download directory in options.")
+                Exit Sub
+            End If
+
+            ' File paths are built by plain concatenation with the file name, so the backslash is
+            ' required here.
+            If GoogleFinance.OutputDirectory.EndsWith("\") = False Then
+                GoogleFinance.OutputDirectory += "\"
+            End If
+
+            If System.IO.Directory.Exists(GoogleFinance.OutputDirectory) = False Then
+                MsgBox("Output directory could not be found, please check to make sure current directory exists.")
+                Exit Sub
+            End If
+
+            ' The button text also serves as the run state, and the Click handler branches on
+            ' these exact strings.
+            btnGoogleIntraDownload.Text = "Cancel"
+            cbGoogleIntraDays.Enabled = False
+
+            bwGoogleIntraday.RunWorkerAsync(GoogleFinance)
+
+        ElseIf btnGoogleIntraDownload.Text = "Cancel" Then
+            ' The button stays disabled until RunWorkerCompleted, so cancel cannot be requested
+            ' twice.
+            btnGoogleIntraDownload.Enabled = False
+            bwGoogleIntraday.CancelAsync()
+        End If
+    End Sub
+
+    Private Sub bwGoogleIntraday_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwGoogleIntraday.DoWork
+        ' Worker threads do not inherit the UI culture, so this sets the culture that CDec, CDbl
+        ' and the date and time formats use.
+        Threading.Thread.CurrentThread.CurrentCulture = Globals.sCultureInfo
+
+        Dim vReader As New System.IO.StreamReader((Application.StartupPath & "\SymbolDirectory\NSEList.txt"))
+
+        While Not vReader.EndOfStream
+            ' Cancellation is checked only between symbols, so a download already in progress
+            ' finishes first.
+            If bwGoogleIntraday.CancellationPending Then
+                e.Cancel = True
+                Exit While
+            Else
+                Dim line As String = vReader.ReadLine()
+                Dim sThe20ByteLineSplitArray As String() = line.Split(","c)
+
+                ' Lines need at least "SYMBOL,EXCHANGE", and shorter lines are skipped.
+                If sThe20ByteLineSplitArray.Length > 1 Then
+                    bwGoogleIntraday.ReportProgress(1, sThe20ByteLineSplitArray(0).Trim().ToUpper())
+                    DESC(sThe20ByteLineSplitArray(0).Trim().ToUpper(), sThe20ByteLineSplitArray(1).Trim().ToUpper(), e)
+                End If
+            End If
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' The settings come from the GoogleFinanceData passed at start, so option changes made during
+    ''' a run do not apply to it.
+    ''' </summary>
+    Private Sub DESC(ByVal sSymbol As String, ByVal sExchange As String, ByVal bwGoogleIntraday As System.ComponentModel.DoWorkEventArgs)
+        Dim currentDateTime As DateTime
+        ' The old file is removed before the request, so a failed download leaves no stale file
+        ' for this symbol.
+        If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
+            File.Delete(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+        End If
+
+        Dim response As HttpWebResponse = Nothing
+        Try
+            ' i=60 asks for 60-second bars, and p asks for that many days.
+            Dim request As HttpWebRequest = CType(WebRequest.Create("http://www.google.com/finance/getprices?q=" & sSymbol & "&x=" & sExchange & "&i=60&p=" & _
+                DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).Days().ToString & "d&f=d,h,c,o,l,v"), HttpWebRequest)
+            response = CType(request.GetResponse, HttpWebResponse)
+            Dim reader As New StreamReader(response.GetResponseStream)
+
+            ' The first five response lines are skipped unread. If the sixth line contains
+            ' TIMEZONE_OFFSET, one more line is skipped, and the next line must then be
+            ' "INTERVAL=n". A non-number there throws, and the catch below logs it.
+            reader.ReadLine()
+            reader.ReadLine()
+            reader.ReadLine()
+            reader.ReadLine()
+            reader.ReadLine()
+            Dim item As String = reader.ReadLine
+            If item.Contains("TIMEZONE_OFFSET") Then
+                reader.ReadLine()
+            End If
+
+            Dim iDurationInMinutes As Int32 = 0
+
+            iDurationInMinutes = CType(reader.ReadLine.Trim.Replace("INTERVAL=", String.Empty), Int32)
+
+            Dim writer As New StreamWriter(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+
+            If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).AppendHeader AndAlso Not DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).iHeaderString() = String.Empty Then
+                writer.WriteLine(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).iHeaderString)
+            End If
+
+            While Not reader.EndOfStream
+
+                Dim sThe20ByteLineSplitArray As String() = reader.ReadLine().Split(","c)
+
+                ' A row whose first field starts with "a" holds an absolute Unix time in seconds.
+                ' Every other row holds a count added as minutes to the last "a" row's time, which
+                ' is why currentDateTime is declared outside the loop.
+                If sThe20ByteLineSplitArray(0).StartsWith("a") Then
+
+
+                    sThe20ByteLineSplitArray(0) = sThe20ByteLineSplitArray(0).Replace("a", String.Empty)
+
+                    Dim newBaseTime As DateTime = DateTime.Parse("1970-01-01 00:00:00")
+
+                    newBaseTime = newBaseTime.AddMinutes(iDurationInMinutes)
+
+                    currentDateTime = newBaseTime.AddSeconds(CDbl(sThe20ByteLineSplitArray(0)))
+
+                    Dim objBar As New OHLC()
+
+                    objBar.DateTime = currentDateTime
+
+                    objBar.ClosePrice = CDec(sThe20ByteLineSplitArray(4).Trim())
+                    objBar.OpenPrice = CDec(sThe20ByteLineSplitArray(2).Trim())
+                    objBar.HighPrice = CDec(sThe20ByteLineSplitArray(3).Trim())
+                    objBar.LowPrice = CDec(sThe20ByteLineSplitArray(1).Trim())
+                    objBar.Volume = CInt(sThe20ByteLineSplitArray(5).Trim())
+
+                    ' A bar dated after the start of next week makes the output file get deleted,
+                    ' a message get shown and the whole run get cancelled.
+                    If objBar.DateTime.CompareTo(Globals.GetNextWeeksFirstDayDate()) = 1 Then
+                        writer.Close()
+                        writer.Dispose()
+                        If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
+                            File.Delete(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+                        End If
+                        response.Close()
+                        reader.Close()
+                        reader.Dispose()
+                        MsgBox("Please make sure to use data from next weeks first date.  It seams your SYSTEM DATE is incorrect.")
+                        ' Me is needed because the parameter named bwGoogleIntraday shadows the
+                        ' worker field. DoWork sees CancellationPending before the next symbol and
+                        ' ends as cancelled.
+                        Me.bwGoogleIntraday.CancelAsync() : Exit Sub
+                    End If
+
+                    If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterData Then
+
+                        ' Times are compared as HHMMSS integers, so 15:30:00 becomes 153000. Only
+                        ' bars strictly earlier than the filter time are written, and a bar
+                        ' exactly at the filter time is dropped.
+                        Dim filterToTime As Int32 = ((DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Hour * 10000) + (DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Minute * 100) + DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Second())
+                        Dim currentTime As Int32 = ((objBar.DateTime.Hour * 10000) + (objBar.DateTime.Minute * 100) + objBar.DateTime.Second())
+
+                        If (filterToTime > currentTime) Then
+                            writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                        End If
+
+                    Else
+                        writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                    End If
+                Else
+
+
+
+
+                    Dim objBar As New OHLC()
+
+                    objBar.DateTime = currentDateTime.AddMinutes(CDbl(sThe20ByteLineSplitArray(0).Trim()))
+
+                    objBar.ClosePrice = CDec(sThe20ByteLineSplitArray(4).Trim())
+                    objBar.OpenPrice = CDec(sThe20ByteLineSplitArray(2).Trim())
+                    objBar.HighPrice = CDec(sThe20ByteLineSplitArray(3).Trim())
+                    objBar.LowPrice = CDec(sThe20ByteLineSplitArray(1).Trim())
+                    objBar.Volume = CInt(sThe20ByteLineSplitArray(5).Trim())
+
+                    If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterData Then
+                        Dim filterToTime As Int32 = ((DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Hour * 10000) + (DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Minute * 100) + DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Second())
+                        Dim currentTime As Int32 = ((objBar.DateTime.Hour * 10000) + (objBar.DateTime.Minute * 100) + objBar.DateTime.Second())
+
+                        If (filterToTime > currentTime) Then
+                            writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                        End If
+                    Else
+                        writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                    End If
+                End If
+
+            End While
+
+            response.Close()
+            reader.Close()
+            reader.Dispose()
+            writer.Close()
+            writer.Dispose()
+
+        Catch ex As Exception
+            ' A failure for one symbol is logged and the caller moves on to the next symbol.
+            Globals.WriteToErrorLog(sSymbol, ex.Message())
+        End Try
+
+    End Sub
+
+    Private Sub bwGoogleIntraday_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwGoogleIntraday.ProgressChanged
+        ' Only the symbol in UserState is shown, and the percentage is ignored.
+        lblGoogleIntraLabel.Text = "Working: " & e.UserState
+    End Sub
+
+    Private Sub bwGoogleIntraday_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwGoogleIntraday.RunWorkerCompleted
+        ' Cancelled is also true after the system-date abort, because that path calls CancelAsync.
+        If e.Cancelled Then
+            lblGoogleIntraLabel.Text = "Intra Download Canceled"
+        Else
+            lblGoogleIntraLabel.Text = "Idle..."
+        End If
+        btnGoogleIntraDownload.Enabled = True
+        cbGoogleIntraDays.Enabled = True
+        btnGoogleIntraDownload.Text = "Start"
+    End Sub
+
+    Private Sub frmGoogleIntraday_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Icon = AppIcons.GetSDIcon
+
+        ' Setting the index raises SelectedIndexChanged, which saves the settings again.
+        cbGoogleIntraDays.SelectedIndex = AppSettings.GetInstance.GoogleIntraSelectedDays
+    End Sub
+
+    Private Sub cbGoogleIntraDays_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbGoogleIntraDays.SelectedIndexChanged
+        AppSettings.GetInstance.GoogleIntraSelectedDays = cbGoogleIntraDays.SelectedIndex
+        AppSettings.GetInstance.Save()
+    End Sub
+
+    ''' <summary>
+    ''' A failure to open the link is silently ignored.
+    ''' </summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Try
+            Process.Start("http://www.microsoft.com/express/download/")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
+        Try
+            Process.Start("http://www.charts-author.example/istl")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
+        Try
+            Process.Start("http://www.dotnetfunda.net/codes/code.aspx?tutcode=57")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        Try
+            Process.Start("http://www.icsharpcode.net/opensource/sd/")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        Try
+            Process.Start("http://finance.google.com/finance/info?client=ig&q=NSE:RELIANCE")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+End Class
