@@ -14,14 +14,14 @@ Public Class frmGoogleIntraday
     Private Function CreateColumnFormatString() As String
         Dim vColumnFormatString As New StringBuilder
 
-        AppendColumnName(AppSettings.GetInstance.iColumn1, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn2, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn3, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn4, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn5, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn6, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn7, vColumnFormatString)
-        AppendColumnName(AppSettings.GetInstance.iColumn8, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn1, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn2, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn3, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn4, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn5, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn6, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn7, vColumnFormatString)
+        AppendColumnName(My.Settings.iColumn8, vColumnFormatString)
 
         If vColumnFormatString.Length = 0 Then
             Return String.Empty
@@ -40,21 +40,21 @@ Public Class frmGoogleIntraday
     ''' </summary>
     Private Sub AppendColumnName(ByVal iColumn As Integer, ByVal sb As StringBuilder)
         If iColumn = 0 Then
-            sb.Append("{0}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{0}" & My.Settings.iDelimiter)
         ElseIf iColumn = 1 Then
-            sb.Append("{1:" & AppSettings.GetInstance.iDateFormatString & "}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{1:" & My.Settings.iDateFormatString & "}" & My.Settings.iDelimiter)
         ElseIf iColumn = 2 Then
-            sb.Append("{1:" & AppSettings.GetInstance.iTimeFormatString & "}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{1:" & My.Settings.iTimeFormatString & "}" & My.Settings.iDelimiter)
         ElseIf iColumn = 3 Then
-            sb.Append("{2}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{2}" & My.Settings.iDelimiter)
         ElseIf iColumn = 4 Then
-            sb.Append("{3}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{3}" & My.Settings.iDelimiter)
         ElseIf iColumn = 5 Then
-            sb.Append("{4}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{4}" & My.Settings.iDelimiter)
         ElseIf iColumn = 6 Then
-            sb.Append("{5}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{5}" & My.Settings.iDelimiter)
         ElseIf iColumn = 7 Then
-            sb.Append("{6}" & AppSettings.GetInstance.iDelimiter)
+            sb.Append("{6}" & My.Settings.iDelimiter)
         End If
     End Sub
 
@@ -68,13 +68,13 @@ Public Class frmGoogleIntraday
 
             Dim GoogleFinance As New GoogleFinanceData
 
-            GoogleFinance.AppendHeader = AppSettings.GetInstance.iAppendHeader
-            GoogleFinance.OutputDirectory = AppSettings.GetInstance.GoogleIntraPath
-            GoogleFinance.FileExtention = AppSettings.GetInstance.iFileExtention
-            GoogleFinance.FilterData = AppSettings.GetInstance.iFilterData
-            GoogleFinance.FilterDataTime = AppSettings.GetInstance.iFilterDataTime
+            GoogleFinance.AppendHeader = My.Settings.iAppendHeader
+            GoogleFinance.OutputDirectory = My.Settings.GoogleIntraPath
+            GoogleFinance.FileExtention = My.Settings.iFileExtention
+            GoogleFinance.FilterData = My.Settings.iFilterData
+            GoogleFinance.FilterDataTime = My.Settings.iFilterDataTime
             GoogleFinance.ColumnFormatString = CreateColumnFormatString()
-            GoogleFinance.iHeaderString = AppSettings.GetInstance.iHeaderString
+            GoogleFinance.iHeaderString = My.Settings.iHeaderString
             ' Item index 0 is "1 Day", so the index plus one gives the day count.
             GoogleFinance.Days = cbGoogleIntraDays.SelectedIndex + 1
 
@@ -117,7 +117,7 @@ Public Class frmGoogleIntraday
     Private Sub bwGoogleIntraday_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwGoogleIntraday.DoWork
         ' Worker threads do not inherit the UI culture, so this sets the culture that CDec, CDbl
         ' and the date and time formats use.
-        Threading.Thread.CurrentThread.CurrentCulture = Globals.sCultureInfo
+        Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
 
         Dim vReader As New System.IO.StreamReader((Application.StartupPath & "\SymbolDirectory\NSEList.txt"))
 
@@ -213,7 +213,7 @@ Public Class frmGoogleIntraday
 
                     ' A bar dated after the start of next week makes the output file get deleted,
                     ' a message get shown and the whole run get cancelled.
-                    If objBar.DateTime.CompareTo(Globals.GetNextWeeksFirstDayDate()) = 1 Then
+                    If objBar.DateTime.CompareTo(Helper.GetNextWeeksFirstDayDate()) = 1 Then
                         writer.Close()
                         writer.Dispose()
                         If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
@@ -281,7 +281,7 @@ Public Class frmGoogleIntraday
 
         Catch ex As Exception
             ' A failure for one symbol is logged and the caller moves on to the next symbol.
-            Globals.WriteToErrorLog(sSymbol, ex.Message())
+            Helper.HandleException(sSymbol, ex.Message())
         End Try
 
     End Sub
@@ -304,15 +304,15 @@ Public Class frmGoogleIntraday
     End Sub
 
     Private Sub frmGoogleIntraday_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = AppIcons.GetSDIcon
+        Me.Icon = My.Resources.AppIcon
 
         ' Setting the index raises SelectedIndexChanged, which saves the settings again.
-        cbGoogleIntraDays.SelectedIndex = AppSettings.GetInstance.GoogleIntraSelectedDays
+        cbGoogleIntraDays.SelectedIndex = My.Settings.GoogleIntraSelectedDays
     End Sub
 
     Private Sub cbGoogleIntraDays_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbGoogleIntraDays.SelectedIndexChanged
-        AppSettings.GetInstance.GoogleIntraSelectedDays = cbGoogleIntraDays.SelectedIndex
-        AppSettings.GetInstance.Save()
+        My.Settings.GoogleIntraSelectedDays = cbGoogleIntraDays.SelectedIndex
+        My.Settings.Save()
     End Sub
 
     ''' <summary>

@@ -10,51 +10,52 @@ Public Class frmMCXEod
 
     Private Function GetHeaderString() As String
         Dim _strHeader As New StringBuilder
-        ' The order of these calls fixes the column order of the header line. Each DC.eColumnN
+        ' The order of these calls fixes the column order of the header line. Each My.Settings.eColumnN
         ' value picks which token goes in position N.
-        AppendHeader(DC.eColumn1, _strHeader)
-        AppendHeader(DC.eColumn2, _strHeader)
-        AppendHeader(DC.eColumn3, _strHeader)
-        AppendHeader(DC.eColumn4, _strHeader)
-        AppendHeader(DC.eColumn5, _strHeader)
-        AppendHeader(DC.eColumn6, _strHeader)
-        AppendHeader(DC.eColumn7, _strHeader)
-        AppendHeader(DC.eColumn8, _strHeader)
+        AppendHeader(My.Settings.eColumn1, _strHeader)
+        AppendHeader(My.Settings.eColumn2, _strHeader)
+        AppendHeader(My.Settings.eColumn3, _strHeader)
+        AppendHeader(My.Settings.eColumn4, _strHeader)
+        AppendHeader(My.Settings.eColumn5, _strHeader)
+        AppendHeader(My.Settings.eColumn6, _strHeader)
+        AppendHeader(My.Settings.eColumn7, _strHeader)
+        AppendHeader(My.Settings.eColumn8, _strHeader)
         ' Cuts off the delimiter left after the last field, so with delimiter ";" the text
-        ' "<TICKER>;<OPEN>;" becomes "<TICKER>;<OPEN>".
+        ' "{0};{2};" becomes "{0};{2}".
         Return _strHeader.ToString.Substring(0, _strHeader.Length - 1)
     End Function
 
     ''' <summary>
-    ''' Maps 0 to 8 to a header token, each followed by the delimiter. Any other value appends
-    ''' nothing, so that column is left out of the header.
+    ''' Maps 0 to 8 to a String.Format placeholder, each followed by the delimiter: 1 and 2 both
+    ''' take the date, with the date and time format, and n from 3 to 8 takes {n-1}. Any other
+    ''' value appends nothing, so that column is left out.
     ''' </summary>
     Private Sub AppendHeader(ByVal value As Integer, ByVal header As StringBuilder)
         If value = 0 Then
-            header.Append("<TICKER>" & DC.eDelimiter)
+            header.Append("{0}" & My.Settings.eDelimiter)
         ElseIf value = 1 Then
-            header.Append("<" & DC.eDateFormatString & ">" & DC.eDelimiter)
+            header.Append("{1:" & My.Settings.eDateFormatString & "}" & My.Settings.eDelimiter)
         ElseIf value = 2 Then
-            header.Append("<" & DC.eTimeFormatString & ">" & DC.eDelimiter)
+            header.Append("{1:" & My.Settings.eTimeFormatString & "}" & My.Settings.eDelimiter)
         ElseIf value = 3 Then
-            header.Append("<OPEN>" & DC.eDelimiter)
+            header.Append("{2}" & My.Settings.eDelimiter)
         ElseIf value = 4 Then
-            header.Append("<HIGH>" & DC.eDelimiter)
+            header.Append("{3}" & My.Settings.eDelimiter)
         ElseIf value = 5 Then
-            header.Append("<LOW>" & DC.eDelimiter)
+            header.Append("{4}" & My.Settings.eDelimiter)
         ElseIf value = 6 Then
-            header.Append("<CLOSE>" & DC.eDelimiter)
+            header.Append("{5}" & My.Settings.eDelimiter)
         ElseIf value = 7 Then
-            header.Append("<VOL>" & DC.eDelimiter)
+            header.Append("{6}" & My.Settings.eDelimiter)
         ElseIf value = 8 Then
-            header.Append("<OI>" & DC.eDelimiter)
+            header.Append("{7}" & My.Settings.eDelimiter)
         End If
     End Sub
 
     Private Sub btnMCXEodDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMCXEodDownload.Click
         ' Culture is per thread. It is set here for the date comparisons and set again in DoWork,
         ' because the worker runs on another thread.
-        Threading.Thread.CurrentThread.CurrentCulture = Helper.CISCulture()
+        Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
         If dtpMCXEodStart.Value.CompareTo(dtpMCXEodEnd.Value) = 1 Then
             MsgBox("Start Date is greater than End Date", MsgBoxStyle.OkOnly)
         ElseIf dtpMCXEodEnd.Value.CompareTo(Helper.PreviousBusDay) = 1 Then
@@ -64,15 +65,15 @@ Public Class frmMCXEod
             ' stops it, so renaming either caption breaks this branch.
             If btnMCXEodDownload.Text = "Download" Then
                 Dim _data As New QuoteData
-                _data.SetHeaderFlag(DC.eAppendHeader)
-                _data.SetOutputPath(DC.MCXEodPath)
-                ' The end picker goes into the trading date and the start picker into
+                _data.SetHeaderFlag(My.Settings.eAppendHeader)
+                _data.SetOutputPath(My.Settings.MCXEodPath)
+                ' The start picker goes into the trading date and the end picker into
                 ' SetCommodity. DoWork reads them back under these names.
-                _data.SetTradingDate(dtpMCXEodEnd.Value)
-                _data.SetFileExtention(DC.eFileExtention)
+                _data.SetTradingDate(dtpMCXEodStart.Value)
+                _data.SetFileExtention(My.Settings.eFileExtention)
                 _data.SetOutputFormat(GetHeaderString)
-                _data.SetHeaderString(DC.eHeaderString)
-                _data.SetCommodity(dtpMCXEodStart.Value)
+                _data.SetHeaderString(My.Settings.eHeaderString)
+                _data.SetCommodity(dtpMCXEodEnd.Value)
                 If _data.GetOutputFormat() = String.Empty Then
                     MsgBox("Please select atleast one value for output file.")
                     Exit Sub
@@ -118,7 +119,7 @@ Public Class frmMCXEod
     End Sub
 
     Private Sub bwMCXEod_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwMCXEod.DoWork
-        Threading.Thread.CurrentThread.CurrentCulture = Helper.CISCulture()
+        Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
         Dim _data As QuoteData = CType(e.Argument, QuoteData)
         Dim _current As String
         Dim _archive As String
@@ -356,11 +357,11 @@ Public Class frmMCXEod
                     _historical.SetVolume(CInt(_quoteString(8).Trim))
                     _historical.SetDelOI(CInt(_quoteString(11).Trim))
                     ' One quote is kept per symbol. When a symbol repeats, the row with the
-                    ' earlier GetTradingDate replaces the stored one.
+                    ' earlier expiry replaces the stored one.
                     If _qlist.ContainsKey(_historical.GetSymbol) = True Then
                         Dim _currentQuote As MCXQuote
                         _currentQuote = _qlist.Item(_historical.GetSymbol)
-                        If _historical.GetTradingDate.CompareTo(_currentQuote.GetTradingDate) = -1 Then
+                        If _historical.GetExpiry.CompareTo(_currentQuote.GetExpiry) = -1 Then
                             _qlist.Remove(_historical.GetSymbol)
                             _qlist.Add(_historical.GetSymbol, _historical)
                         End If
@@ -394,7 +395,7 @@ Public Class frmMCXEod
         Catch ex As Exception
             ' A failure only ends the current day. It is reported with the date, and the loop
             ' moves on to the next day.
-            Helper.InputBox(getdate.ToShortDateString, ex.Message)
+            Helper.HandleException(getdate.ToShortDateString, ex.Message)
         End Try
     End Sub
 
@@ -429,7 +430,7 @@ Public Class frmMCXEod
     End Sub
 
     Private Sub frmMCXEod_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Icon = Common.SetIcon
+        Me.Icon = My.Resources.AppIcon
         ' Checking a default mode makes sure one of the two branches in the click handler always
         ' runs.
         rbMCXEodCurrent.Checked = True

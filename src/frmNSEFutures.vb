@@ -13,7 +13,7 @@ Public Class frmNSEFutures
 
     'this is a common funtion used to extract the bhav file from the zip data
     Private Function ExtractFileStream(ByVal streamData() As Byte, ByVal DwnloadDate As Date) As String()
-        Using zip As ZipFile = ZipFile.Read(streamData)
+        Using zip As ZipFile = ZipFile.Read(New MemoryStream(streamData))
             Dim e As ZipEntry = Nothing
             ' The entry name is built the same way as the archive name. For 05-Mar-2013 it is
             ' "fo05MAR2013bhav.csv", with ToUpper turning "Mar" into "MAR". If no entry has this
@@ -57,40 +57,42 @@ Public Class frmNSEFutures
     'declaration for formatting the file which appends the header and column selected
     Private Function AppendColumnName() As String
         Dim builder As New StringBuilder
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn1, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn2, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn3, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn4, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn5, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn6, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn7, builder)
-        AppendColumnNameBuilder(AppSettings.Instance.eColumn8, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn1, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn2, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn3, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn4, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn5, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn6, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn7, builder)
+        AppendColumnNameBuilder(My.Settings.eColumn8, builder)
         If builder.Length = 0 Then Return String.Empty
         ' Only the last character is dropped, so this assumes a one-character delimiter. With
-        ' columns 5 and 8 and "," the result is "OPEN,CLOSE".
+        ' columns 5 and 8 and "," the result is "{4},{7}".
         Return builder.ToString.Substring(0, builder.Length - 1)
     End Function
 
     Private Sub AppendColumnNameBuilder(ByVal bulderNumber As Integer, ByVal builder As StringBuilder)
         ' A value outside 0 to 8 adds nothing, so a column slot holding such a value is skipped.
+        ' Codes 1 and 2 both use {1}, with the date and time format; a code n from 3 to 8 uses
+        ' {n-1}.
         If bulderNumber = 0 Then
-            builder.Append("INSTRUMENT" & AppSettings.Instance.eDelimiter)
+            builder.Append("{0}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 1 Then
-            builder.Append("SYMBOL" & AppSettings.Instance.eDateFormatString & "EXPIRY" & AppSettings.Instance.eDelimiter)
+            builder.Append("{1:" & My.Settings.eDateFormatString & "}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 2 Then
-            builder.Append("SYMBOL" & AppSettings.Instance.eTimeFormatString & "EXPIRY" & AppSettings.Instance.eDelimiter)
+            builder.Append("{1:" & My.Settings.eTimeFormatString & "}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 3 Then
-            builder.Append("STRIKE_PR" & AppSettings.Instance.eDelimiter)
+            builder.Append("{2}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 4 Then
-            builder.Append("OPTION_TYP" & AppSettings.Instance.eDelimiter)
+            builder.Append("{3}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 5 Then
-            builder.Append("OPEN" & AppSettings.Instance.eDelimiter)
+            builder.Append("{4}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 6 Then
-            builder.Append("HIGH" & AppSettings.Instance.eDelimiter)
+            builder.Append("{5}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 7 Then
-            builder.Append("LOW" & AppSettings.Instance.eDelimiter)
+            builder.Append("{6}" & My.Settings.eDelimiter)
         ElseIf bulderNumber = 8 Then
-            builder.Append("CLOSE" & AppSettings.Instance.eDelimiter)
+            builder.Append("{7}" & My.Settings.eDelimiter)
         Else : End If
     End Sub
 
@@ -109,12 +111,12 @@ Public Class frmNSEFutures
         End If
         Dim nseFuturesDataSet As New files
         With nseFuturesDataSet
-            .append_header = AppSettings.Instance.eAppendHeader
-            .file_path = AppSettings.Instance.NseFuturesPath
-            .file_date = dtpNseFuturesEnd.Value
-            .file_extension = AppSettings.Instance.eFileExtention
+            .append_header = My.Settings.eAppendHeader
+            .file_path = My.Settings.NseFuturesPath
+            .fileCreateEndDate = dtpNseFuturesEnd.Value
+            .file_extension = My.Settings.eFileExtention
             .Column_string = AppendColumnName()
-            .header_string = AppSettings.Instance.eHeaderString
+            .header_string = My.Settings.eHeaderString
             .fileCreateStartDate = dtpNseFuturesStart.Value
 
 
@@ -194,7 +196,8 @@ Public Class frmNSEFutures
 
             Dim LineFormPathData As String() = ExtractFileStream(data, fileCreateStartdate)
             Dim readData As New List(Of structFuturesData)
-            Dim tempdate As Date = Date.Parse("22-feb-1970")
+            ' tempdate ends as the earliest expiry, so it starts later than any expiry.
+            Dim tempdate As Date = Date.MaxValue
             ' Starts at 1 to skip the CSV header row.
             For n As Integer = 1 To LineFormPathData.Length - 1
 
@@ -308,7 +311,7 @@ Public Class frmNSEFutures
 #Region "Hyper Links"
 
     Private Sub frmNSEFutures_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        Me.Icon = Icons.GetIMGIcon
+        Me.Icon = My.Resources.AppIcon
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

@@ -4,47 +4,47 @@ Imports Ionic.Zip
 Public Class frmNseEod
 
     ''' <summary>
-    ''' Builds the header line from the eight column slots in settings. Each slot appends one field
-    ''' name plus the delimiter, and the Substring cuts only one trailing character, so this relies
-    ''' on a single-character delimiter. Example: if the slots hold 0, 3 and 6 and the rest hold
-    ''' values outside 0 to 8, the delimiter "," gives "Symbol,Open,Close".
+    ''' Builds the row format from the eight column slots in settings. Each slot appends one
+    ''' placeholder plus the delimiter, and the Substring cuts only one trailing character, so this
+    ''' relies on a single-character delimiter. Example: if the slots hold 0, 3 and 6 and the rest
+    ''' hold values outside 0 to 8, the delimiter "," gives "{0},{2},{5}".
     ''' </summary>
     Private Function CreateHeaderString() As String
         Dim sb As New System.Text.StringBuilder
-        AppendCsvConfig(Settings.GetSettings.eColumn1, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn2, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn3, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn4, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn5, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn6, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn7, sb)
-        AppendCsvConfig(Settings.GetSettings.eColumn8, sb)
+        AppendCsvConfig(My.Settings.eColumn1, sb)
+        AppendCsvConfig(My.Settings.eColumn2, sb)
+        AppendCsvConfig(My.Settings.eColumn3, sb)
+        AppendCsvConfig(My.Settings.eColumn4, sb)
+        AppendCsvConfig(My.Settings.eColumn5, sb)
+        AppendCsvConfig(My.Settings.eColumn6, sb)
+        AppendCsvConfig(My.Settings.eColumn7, sb)
+        AppendCsvConfig(My.Settings.eColumn8, sb)
         Return sb.ToString.Substring(0, sb.Length - 1)
     End Function
 
     ''' <summary>
-    ''' Codes 0 to 8 pick a field. Any other code appends nothing, so a slot can be left unused. The
-    ''' date and time format strings are written inside double quotes.
+    ''' Codes 0 to 8 pick a field. Any other code appends nothing, so a slot can be left unused. Codes
+    ''' 1 and 2 both take the date argument, with the date and time format respectively.
     ''' </summary>
     Private Sub AppendCsvConfig(ByVal eColumn As Integer, ByVal sb As System.Text.StringBuilder)
         If eColumn = 0 Then
-            sb.Append("Symbol" + Settings.GetSettings.eDelimiter)
+            sb.Append("{0}" + My.Settings.eDelimiter)
         ElseIf eColumn = 1 Then
-            sb.Append("""" + Settings.GetSettings.eDateFormatString + """" + Settings.GetSettings.eDelimiter)
+            sb.Append("{1:" + My.Settings.eDateFormatString + "}" + My.Settings.eDelimiter)
         ElseIf eColumn = 2 Then
-            sb.Append("""" + Settings.GetSettings.eTimeFormatString + """" + Settings.GetSettings.eDelimiter)
+            sb.Append("{1:" + My.Settings.eTimeFormatString + "}" + My.Settings.eDelimiter)
         ElseIf eColumn = 3 Then
-            sb.Append("Open" + Settings.GetSettings.eDelimiter)
+            sb.Append("{2}" + My.Settings.eDelimiter)
         ElseIf eColumn = 4 Then
-            sb.Append("High" + Settings.GetSettings.eDelimiter)
+            sb.Append("{3}" + My.Settings.eDelimiter)
         ElseIf eColumn = 5 Then
-            sb.Append("Low" + Settings.GetSettings.eDelimiter)
+            sb.Append("{4}" + My.Settings.eDelimiter)
         ElseIf eColumn = 6 Then
-            sb.Append("Close" + Settings.GetSettings.eDelimiter)
+            sb.Append("{5}" + My.Settings.eDelimiter)
         ElseIf eColumn = 7 Then
-            sb.Append("Volume" + Settings.GetSettings.eDelimiter)
+            sb.Append("{6}" + My.Settings.eDelimiter)
         ElseIf eColumn = 8 Then
-            sb.Append("OI" + Settings.GetSettings.eDelimiter)
+            sb.Append("{7}" + My.Settings.eDelimiter)
         Else
             Exit Sub
         End If
@@ -55,25 +55,25 @@ Public Class frmNseEod
     ''' a pool thread that does not take this thread's culture.
     ''' </summary>
     Private Sub btnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDownload.Click
-        System.Threading.Thread.CurrentThread.CurrentCulture = Util.GetCultureInfoFormat
+        System.Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
         If dtpNSEStartDate.Value > dtpNseEndDate.Value Then
             MsgBox("End Date cannot be less than Start Date")
-        ElseIf dtpNseEndDate.Value > Util.GetDateBackTimeStamp Then
+        ElseIf dtpNseEndDate.Value > Helper.Get_Current_Market_Time Then
             MsgBox("End Date cannot be greater than ")
         Else
             ' The button caption doubles as the run state, so these two strings must match the
             ' captions set below and in RunWorkerCompleted.
             If btnDownload.Text = "Download" Then
                 Dim ss As New SymbolSettings
-                ss.AppendHeader = Settings.GetSettings.eAppendHeader
+                ss.AppendHeader = My.Settings.eAppendHeader
                 ss.HeaderEndDate = dtpNseEndDate.Value
-                ss.Extension = Settings.GetSettings.eFileExtention
+                ss.Extension = My.Settings.eFileExtention
                 ss.Header = CreateHeaderString()
-                ss.HeaderString = Settings.GetSettings.eHeaderString
+                ss.HeaderString = My.Settings.eHeaderString
                 ss.HeaderStartDate = dtpNSEStartDate.Value
 
 
-                ss.OutFolder = Settings.GetSettings.NseEodPath
+                ss.OutFolder = My.Settings.NseEodPath
                 If ss.Header = String.Empty Then
                     MsgBox("Output mode is file but output folder path is not set")
                     Exit Sub
@@ -121,7 +121,7 @@ Public Class frmNseEod
     End Sub
 
     Private Sub bwNseEod_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwNseEod.DoWork
-        System.Threading.Thread.CurrentThread.CurrentCulture = Util.GetCultureInfoFormat
+        System.Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
         Dim ss As SymbolSettings = e.Argument
         If ss.CurrentProcess = 1 Then
             Dim dt As Date = ss.HeaderStartDate
@@ -192,7 +192,7 @@ Public Class frmNseEod
             sr.Close()
             sr.Dispose()
         Catch ex As Exception
-            Util.WriteLog(sStockSymbol, ex.Message)
+            Helper.HandleException(sStockSymbol, ex.Message)
             Exit Sub
         End Try
         Try
@@ -244,7 +244,7 @@ Public Class frmNseEod
             sr.Close()
             sr.Dispose()
         Catch ex As Exception
-            Util.WriteLog(sStockSymbol, ex.Message)
+            Helper.HandleException(sStockSymbol, ex.Message)
         End Try
     End Sub
 
@@ -368,7 +368,7 @@ Public Class frmNseEod
                 dicSort.Clear()
             End If
         Catch ex As Exception
-            Util.WriteLog(CStr(dt), ex.Message)
+            Helper.HandleException(CStr(dt), ex.Message)
         End Try
     End Sub
 
@@ -395,12 +395,12 @@ Public Class frmNseEod
     End Sub
 
     Private Sub frmNseEod_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = Util.GetAppIcon
+        Me.Icon = My.Resources.AppIcon
         rbNSEBhavcopy.Checked = True
     End Sub
 
     Private Function GetZip(ByVal by() As Byte, ByVal dt As Date) As String()
-        Using oZip As ZipFile = ZipFile.Read(by)
+        Using oZip As ZipFile = ZipFile.Read(New IO.MemoryStream(by))
             ' The entry name must match exactly. If it does not, the indexer gives Nothing,
             ' Extract fails, and the caller logs the error.
             Dim e1 As ZipEntry = oZip(Constants.cFilePrefix + dt.ToString("ddMMMyyyy").ToUpper + Constants.cFileExtensionCsv)

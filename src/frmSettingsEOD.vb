@@ -5,7 +5,7 @@ Public Class frmSettingsEOD
     ' --------------------------------------------------------------------------- 
     Private Sub frmSettingsEOD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'set form icon
-        Me.Icon = MainFormHandler.GetFormIcon()
+        Me.Icon = My.Resources.AppIcon
 
         'get settings from file
         If My.Settings.eAppendHeader Then

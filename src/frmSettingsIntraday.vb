@@ -103,7 +103,7 @@ Public Class frmSettingsIntraday
     'Update settings according to saved settings
     Private Sub frmSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.Icon = FunctionLib.GetIcon
+        Me.Icon = My.Resources.AppIcon
         ' Enabled is set here as well, because assigning a CheckState equal to the current one
         ' raises no CheckedChanged event.
         If My.MySettings.Default.iAppendHeader Then

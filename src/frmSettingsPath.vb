@@ -1,20 +1,20 @@
 Public Class frmSettingsPath
 
     ''' <summary>
-    ''' Fills every box from AppSettings. The browse handlers check for duplicates against these
+    ''' Fills every box from My.Settings. The browse handlers check for duplicates against these
     ''' boxes, so the boxes must be filled before any browse button is used.
     ''' </summary>
     Private Sub frmSettingsPath_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = AppIcon
+        Me.Icon = My.Resources.AppIcon
 
         ' The boxes are disabled, so only the browse handlers change them, and they stay equal to
         ' the saved paths.
-        txtYahooOneMin.Text = AppSettings.YahooOnePath
-        txtYahooFiveMin.Text = AppSettings.YahooFivePath
-        txtGoogleIntraday.Text = AppSettings.GoogleIntraPath
-        txtNSEBhavcopy.Text = AppSettings.NseEodPath
-        txtNseFutures.Text = AppSettings.NseFuturesPath
-        txtMCXEod.Text = AppSettings.MCXEodPath
+        txtYahooOneMin.Text = My.Settings.YahooOnePath
+        txtYahooFiveMin.Text = My.Settings.YahooFivePath
+        txtGoogleIntraday.Text = My.Settings.GoogleIntraPath
+        txtNSEBhavcopy.Text = My.Settings.NseEodPath
+        txtNseFutures.Text = My.Settings.NseFuturesPath
+        txtMCXEod.Text = My.Settings.MCXEodPath
     End Sub
 
     Private Sub btnBrowseYahooOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseYahooOne.Click
@@ -36,10 +36,10 @@ Public Class frmSettingsPath
             ' The box is updated along with the setting so that the other handlers' checks see the
             ' new folder.
             txtYahooOneMin.Text = fbdSettingsPath.SelectedPath
-            AppSettings.YahooOnePath = fbdSettingsPath.SelectedPath
+            My.Settings.YahooOnePath = fbdSettingsPath.SelectedPath
             ' Each accepted choice is saved at once, because the form has no OK or Cancel button
             ' to commit changes later.
-            AppSettings.Save()
+            My.Settings.Save()
         End If
     End Sub
     Private Sub btnBrowseYahooFive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseYahooFive.Click
@@ -53,8 +53,8 @@ Public Class frmSettingsPath
             MsgBox("Folder already selected for other source", MsgBoxStyle.OkOnly)
         Else
             txtYahooFiveMin.Text = fbdSettingsPath.SelectedPath
-            AppSettings.YahooFivePath = fbdSettingsPath.SelectedPath
-            AppSettings.Save()
+            My.Settings.YahooFivePath = fbdSettingsPath.SelectedPath
+            My.Settings.Save()
         End If
     End Sub
     Private Sub btnBrowseGoogleIntraday_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseGoogleIntraday.Click
@@ -67,8 +67,8 @@ Public Class frmSettingsPath
                 MsgBox("Folder already selected for other source", MsgBoxStyle.OkOnly)
             Else
                 txtGoogleIntraday.Text = fbdSettingsPath.SelectedPath
-                AppSettings.GoogleIntraPath = fbdSettingsPath.SelectedPath
-                AppSettings.Save()
+                My.Settings.GoogleIntraPath = fbdSettingsPath.SelectedPath
+                My.Settings.Save()
             End If
         End If
     End Sub
@@ -82,8 +82,8 @@ Public Class frmSettingsPath
                 MsgBox("Folder already selected for other source", MsgBoxStyle.OkOnly)
             Else
                 txtNSEBhavcopy.Text = fbdSettingsPath.SelectedPath
-                AppSettings.NseEodPath = fbdSettingsPath.SelectedPath
-                AppSettings.Save()
+                My.Settings.NseEodPath = fbdSettingsPath.SelectedPath
+                My.Settings.Save()
             End If
         End If
     End Sub
@@ -97,8 +97,8 @@ Public Class frmSettingsPath
                 MsgBox("Folder already selected for other source", MsgBoxStyle.OkOnly)
             Else
                 txtNseFutures.Text = fbdSettingsPath.SelectedPath
-                AppSettings.NseFuturesPath = fbdSettingsPath.SelectedPath
-                AppSettings.Save()
+                My.Settings.NseFuturesPath = fbdSettingsPath.SelectedPath
+                My.Settings.Save()
             End If
         End If
     End Sub
@@ -113,8 +113,8 @@ Public Class frmSettingsPath
                 MsgBox("Folder already selected for other source", MsgBoxStyle.OkOnly)
             Else
                 txtMCXEod.Text = fbdSettingsPath.SelectedPath
-                AppSettings.MCXEodPath = fbdSettingsPath.SelectedPath
-                AppSettings.Save()
+                My.Settings.MCXEodPath = fbdSettingsPath.SelectedPath
+                My.Settings.Save()
             End If
         End If
     End Sub

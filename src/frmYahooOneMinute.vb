@@ -4,19 +4,23 @@ Imports System.Text.RegularExpressions
 
 Public Class frmYahooOneMinute
 
+    ' The ticker list files, one ticker a line, beside the executable.
+    Private Const YahooOneMinuteTickers As String = "YahooOneMinuteTickers.txt"
+    Private Const YahooFiveMinuteTickers As String = "YahooFiveMinuteTickers.txt"
+
 #Region "adders"
 
     Private Function BuildColumnHeader() As String
         Dim hData As New System.Text.StringBuilder
 
-        BuildHeader(PreSets.iColumn1, hData)
-        BuildHeader(PreSets.iColumn2, hData)
-        BuildHeader(PreSets.iColumn3, hData)
-        BuildHeader(PreSets.iColumn4, hData)
-        BuildHeader(PreSets.iColumn5, hData)
-        BuildHeader(PreSets.iColumn6, hData)
-        BuildHeader(PreSets.iColumn7, hData)
-        BuildHeader(PreSets.iColumn8, hData)
+        BuildHeader(My.Settings.iColumn1, hData)
+        BuildHeader(My.Settings.iColumn2, hData)
+        BuildHeader(My.Settings.iColumn3, hData)
+        BuildHeader(My.Settings.iColumn4, hData)
+        BuildHeader(My.Settings.iColumn5, hData)
+        BuildHeader(My.Settings.iColumn6, hData)
+        BuildHeader(My.Settings.iColumn7, hData)
+        BuildHeader(My.Settings.iColumn8, hData)
 
         If hData.Length = 0 Then Return String.Empty
         ' Removes the delimiter appended after the last column. The result is empty when no column
@@ -24,25 +28,27 @@ Public Class frmYahooOneMinute
         Return hData.ToString.Substring(0, hData.Length - 1)
     End Function
     ''' <summary>
-    ''' Maps a column code 0-7 to its token, followed by the delimiter.
+    ''' Maps a column code 0-7 to its String.Format placeholder, followed by the delimiter. The
+    ''' arguments are 0 ticker, 1 timestamp, 2 open, 3 high, 4 low, 5 close, 6 volume; codes 1 and
+    ''' 2 both use {1}, with the date and time format respectively.
     ''' </summary>
     Private Sub BuildHeader(ByVal iC As Integer, ByVal hD As System.Text.StringBuilder)
         If iC = 0 Then
-            hD.Append("%TICKER%" & PreSets.iDelimiter)
+            hD.Append("{0}" & My.Settings.iDelimiter)
         ElseIf iC = 1 Then
-            hD.Append("%" & PreSets.iDateFormatString & "%" & PreSets.iDelimiter)
+            hD.Append("{1:" & My.Settings.iDateFormatString & "}" & My.Settings.iDelimiter)
         ElseIf iC = 2 Then
-            hD.Append("%" & PreSets.iTimeFormatString & "%" & PreSets.iDelimiter)
+            hD.Append("{1:" & My.Settings.iTimeFormatString & "}" & My.Settings.iDelimiter)
         ElseIf iC = 3 Then
-            hD.Append("%CO%" & PreSets.iDelimiter)
+            hD.Append("{2}" & My.Settings.iDelimiter)
         ElseIf iC = 4 Then
-            hD.Append("%HI%" & PreSets.iDelimiter)
+            hD.Append("{3}" & My.Settings.iDelimiter)
         ElseIf iC = 5 Then
-            hD.Append("%LOW%" & PreSets.iDelimiter)
+            hD.Append("{4}" & My.Settings.iDelimiter)
         ElseIf iC = 6 Then
-            hD.Append("%VOL%" & PreSets.iDelimiter)
+            hD.Append("{5}" & My.Settings.iDelimiter)
         ElseIf iC = 7 Then
-            hD.Append("%OI%" & PreSets.iDelimiter)
+            hD.Append("{6}" & My.Settings.iDelimiter)
         Else
             'nothing to add -- not a filed we know about.
         End If
@@ -61,12 +67,12 @@ Public Class frmYahooOneMinute
 
             Dim cProps As New clsYahooOneMinuteProperties
 
-            cProps.AppendHeader = PreSets.iAppendHeader
-            cProps.FileExtention = PreSets.iFileExtention
-            cProps.FilterData = PreSets.iFilterData
-            cProps.TimeFilter = PreSets.iFilterDataTime
+            cProps.AppendHeader = My.Settings.iAppendHeader
+            cProps.FileExtention = My.Settings.iFileExtention
+            cProps.FilterData = My.Settings.iFilterData
+            cProps.TimeFilter = My.Settings.iFilterDataTime
             cProps.ColumnHeader = BuildColumnHeader()
-            cProps.HeaderString = PreSets.iHeaderString
+            cProps.HeaderString = My.Settings.iHeaderString
 
             ' Checked before the path checks: an empty header means no known column was chosen.
             If cProps.ColumnHeader = String.Empty Then
@@ -76,7 +82,7 @@ Public Class frmYahooOneMinute
 
             If rbYahooOneMin.Checked Then
                 cProps.TimeFrame = 1
-                cProps.YahooPath = PreSets.YahooOnePath
+                cProps.YahooPath = My.Settings.YahooOnePath
                 If cProps.YahooPath = String.Empty Then
                     MsgBox("Unable to find the PreSets for Yahoo CSV downloader [1 min data]", MsgBoxStyle.OkOnly)
                     Exit Sub
@@ -99,7 +105,7 @@ Public Class frmYahooOneMinute
                 End If
             ElseIf rbYahooFiveMin.Checked Then
                 cProps.TimeFrame = 5
-                cProps.YahooPath = PreSets.YahooFivePath
+                cProps.YahooPath = My.Settings.YahooFivePath
                 If cProps.YahooPath = String.Empty Then
                     MsgBox("Unable to find the PreSets for Yahoo CSV downloader [5 min data]", MsgBoxStyle.OkOnly)
                     Exit Sub
@@ -131,7 +137,7 @@ Public Class frmYahooOneMinute
         If bwYahooOne.IsBusy Then bwYahooOne.CancelAsync()
     End Sub
     Private Sub frmYahooOneMinute_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Icon = AppResources.g_AppIcon
+        Me.Icon = My.Resources.AppIcon
         ' Ensures one time frame is always checked, so a click always takes one of the two
         ' branches.
         rbYahooOneMin.Checked = True
@@ -139,7 +145,7 @@ Public Class frmYahooOneMinute
     Private Sub bwYahooOne_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwYahooOne.DoWork
         ' Set on the worker thread itself, because the CType number conversions in GetCsvOneMinute
         ' run here and follow this thread's culture.
-        System.Threading.Thread.CurrentThread.CurrentCulture = AppSettings.DotsCulture
+        System.Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
         Dim cProps As clsYahooOneMinuteProperties = CType(e.Argument, clsYahooOneMinuteProperties)
         If cProps.TimeFrame = 1 Then
             Dim srdrOne As New StreamReader(Application.StartupPath & "\" & YahooOneMinuteTickers)
@@ -255,9 +261,9 @@ Public Class frmYahooOneMinute
                 ocq.dClose = CType(_getData(4), Decimal)
                 ocq.lVolume = CType(_getData(5), Int32)
 
-                ' A bar later than DefaultCloseDate aborts the whole run: the partial file is
+                ' A bar later than Helper.GetNextWeeksFirstDayDate() aborts the whole run: the partial file is
                 ' removed and cancellation is requested. DoWork then stops before the next ticker.
-                If ocq.TimeStamp.CompareTo(DefaultCloseDate) = 1 Then
+                If ocq.TimeStamp.CompareTo(Helper.GetNextWeeksFirstDayDate()) = 1 Then
                     sWriter.Close()
                     sWriter.Dispose()
                     If File.Exists(dProps.YahooPath & TickerSymbol & dProps.FileExtention) Then File.Delete(dProps.YahooPath & TickerSymbol & dProps.FileExtention)
@@ -286,7 +292,7 @@ Public Class frmYahooOneMinute
             sWriter.Dispose()
         Catch ex As Exception
             ' Logs the failure and moves on to the next ticker.
-            LogError(TickerSymbol, ex.Message)
+            Helper.HandleException(TickerSymbol, ex.Message)
         End Try
     End Sub
     Private Sub bwYahooOne_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwYahooOne.ProgressChanged

@@ -499,15 +499,17 @@ Namespace My
             End Set
         End Property
     End Class
-End Namespace
 
-<Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
- Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "2.0.0.0"),  _
- Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
- Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
-Friend Module Resources
-    
-    Private resourceMan As Global.System.Resources.ResourceManager
-    
-    Private resourceCulture As Global.System.Globalization.CultureInfo
-End Module
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.Data_Downloader.My.MySettings
+            Get
+                Return Global.Data_Downloader.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

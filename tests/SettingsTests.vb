@@ -1,0 +1,133 @@
+Public Class SettingsTests
+
+    Private Shared Function OpenIntraday(ByVal main As frmMain) As frmSettingsIntraday
+        main.FormatIntradayDataToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Return Child(Of frmSettingsIntraday)(main)
+    End Function
+
+    Private Shared Function OpenEod(ByVal main As frmMain) As frmSettingsEOD
+        main.FormatEODDataToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Return Child(Of frmSettingsEOD)(main)
+    End Function
+
+    <Fact>
+    Public Sub IntradaySavesWhatIsEnteredAndRestoresItsDefaults()
+        Using main As frmMain = StartMain()
+            Dim form As frmSettingsIntraday = OpenIntraday(main)
+            form.xIntraSettAppendHeader.Checked = True
+            form.txtIntraHeaderStr.Text = "Ticker,Date"
+            form.cbIntraSettDateFormat.SelectedIndex = 1
+            form.cbIntraSettTimeFormat.SelectedIndex = 1
+            form.cbIntraSettDelimiter.SelectedIndex = 0
+            form.cbIntraSettFileExt.SelectedIndex = 0
+            form.xIntraFilterData.Checked = True
+            form.dtpIntraSettFilter.Value = New Date(2013, 3, 5, 15, 30, 0)
+            form.btnIntraGeneralSave.PerformClick()
+            form.tcSettingsIntraday.SelectedTab = form.TabPage2
+            form.cbIntraSettCol1.SelectedIndex = 2
+            form.cbIntraSettCol8.SelectedIndex = 8
+            form.btnIntraColumnSave.PerformClick()
+            AppSettings.Reload()
+            Assert.True(AppSettings.iAppendHeader)
+            Assert.Equal("Ticker,Date", AppSettings.iHeaderString)
+            Assert.Equal("ddMMyy", AppSettings.iDateFormatString)
+            Assert.Equal("HH:mm", AppSettings.iTimeFormatString)
+            Assert.Equal("COMMA", AppSettings.iDelimiter)
+            Assert.Equal(".CSV", AppSettings.iFileExtention)
+            Assert.True(AppSettings.iFilterData)
+            Assert.Equal(New TimeSpan(15, 30, 0), AppSettings.iFilterDataTime.TimeOfDay)
+            Assert.Equal(2, AppSettings.iColumn1)
+            Assert.Equal(8, AppSettings.iColumn8)
+
+            form.btnIntraColumnDefault.PerformClick()
+            form.tcSettingsIntraday.SelectedTab = form.TabPage1
+            form.btnIntraGeneralDefault.PerformClick()
+            AppSettings.Reload()
+            Assert.False(AppSettings.iAppendHeader)
+            Assert.Equal("yyyyMMdd", AppSettings.iDateFormatString)
+            Assert.Equal("HH:mm:ss", AppSettings.iTimeFormatString)
+            Assert.False(AppSettings.iFilterData)
+            Assert.Equal(New TimeSpan(18, 30, 0), AppSettings.iFilterDataTime.TimeOfDay)
+            Assert.Equal({0, 1, 2, 3, 4, 5, 6, 7}, {AppSettings.iColumn1, AppSettings.iColumn2, AppSettings.iColumn3, AppSettings.iColumn4, AppSettings.iColumn5, AppSettings.iColumn6, AppSettings.iColumn7, AppSettings.iColumn8})
+            Assert.False(form.xIntraSettAppendHeader.Checked)
+            Assert.False(form.txtIntraHeaderStr.Enabled)
+            Assert.Equal(0, form.cbIntraSettCol1.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IntradayRefusesItsMismatchedExtensionAndDelimiterWithoutSaving()
+        Using main As frmMain = StartMain()
+            Dim form As frmSettingsIntraday = OpenIntraday(main)
+            form.xIntraSettAppendHeader.Checked = True
+            form.cbIntraSettFileExt.SelectedIndex = 1
+            form.cbIntraSettDelimiter.SelectedIndex = 1
+            Assert.Equal(1, ClosingMessageBoxes(Sub() form.btnIntraGeneralSave.PerformClick()))
+
+            AppSettings.Reload()
+            Assert.False(AppSettings.iAppendHeader)
+            Assert.Equal(",", AppSettings.iDelimiter)
+            Assert.Equal(".txt", AppSettings.iFileExtention)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EodSavesWhatIsEnteredAndRestoresItsDefaults()
+        Using main As frmMain = StartMain()
+            Dim form As frmSettingsEOD = OpenEod(main)
+            form.xEodAppendHeader.Checked = True
+            form.txtEodHeaderString.Text = "Ticker;Date"
+            form.cbEodDateFormat.SelectedIndex = 3
+            form.cbEodTimeFormat.SelectedIndex = 1
+            form.cbEodDelimiter.SelectedIndex = 1
+            form.cbEodFileExtention.SelectedIndex = 0
+            form.btnEodGeneralSave.PerformClick()
+            form.tbSettingsEOD.SelectedTab = form.TabPage2
+            form.cbEodColumn2.SelectedIndex = 2
+            form.cbEodColumn8.SelectedIndex = 9
+            form.btnEodColumnSave.PerformClick()
+
+            AppSettings.Reload()
+            Assert.True(AppSettings.eAppendHeader)
+            Assert.Equal("Ticker;Date", AppSettings.eHeaderString)
+            Assert.Equal("dd-MMM-yyyy", AppSettings.eDateFormatString)
+            Assert.Equal("hhmm", AppSettings.eTimeFormatString)
+            Assert.Equal(";", AppSettings.eDelimiter)
+            Assert.Equal(".txt", AppSettings.eFileExtention)
+            Assert.Equal(2, AppSettings.eColumn2)
+            Assert.Equal(9, AppSettings.eColumn8)
+
+            form.btnEodColumnRestore.PerformClick()
+            form.tbSettingsEOD.SelectedTab = form.TabPage1
+            form.btnEodGeneralRestore.PerformClick()
+            AppSettings.Reload()
+            Assert.False(AppSettings.eAppendHeader)
+            Assert.Equal("none", AppSettings.eDateFormatString)
+            Assert.Equal("none", AppSettings.eTimeFormatString)
+            Assert.Equal(",", AppSettings.eDelimiter)
+            Assert.Equal(".txt", AppSettings.eFileExtention)
+            Assert.Equal({0, 1, 3, 4, 5, 6, 7, 8}, {AppSettings.eColumn1, AppSettings.eColumn2, AppSettings.eColumn3, AppSettings.eColumn4, AppSettings.eColumn5, AppSettings.eColumn6, AppSettings.eColumn7, AppSettings.eColumn8})
+            Assert.False(form.txtEodHeaderString.Enabled)
+            Assert.Equal(1, form.cbEodColumn2.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EodRefusesACsvFileWithoutTheCommaDelimiterWithoutSaving()
+        Using main As frmMain = StartMain()
+            Dim form As frmSettingsEOD = OpenEod(main)
+            form.txtEodHeaderString.Text = "Ticker;Date"
+            form.cbEodFileExtention.SelectedIndex = 1
+            form.cbEodDelimiter.SelectedIndex = 1
+            Assert.Equal(1, ClosingMessageBoxes(Sub() form.btnEodGeneralSave.PerformClick()))
+
+            AppSettings.Reload()
+            Assert.Equal("", AppSettings.eHeaderString)
+            Assert.Equal(",", AppSettings.eDelimiter)
+            Assert.Equal(".txt", AppSettings.eFileExtention)
+        End Using
+    End Sub
+
+End Class
