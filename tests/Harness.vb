@@ -61,6 +61,11 @@ Module Harness
         Return closed
     End Function
 
+    ''' <summary>The path of a data file of the stand-in sites (stubs/Sites/data).</summary>
+    Public Function SiteData(ByVal name As String) As String
+        Return Path.GetFullPath(Path.Combine(Application.StartupPath, "..", "..", "..", "..", "stubs", "Sites", "data", name))
+    End Function
+
     ''' <summary>A new empty folder for a download window's output.</summary>
     Public Function NewFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "dd-test-" & Guid.NewGuid().ToString("N"))
