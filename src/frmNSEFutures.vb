@@ -219,7 +219,7 @@ Public Class frmNSEFutures
                         structDataformList.symbol = FuturesArray(1).Trim
                         structDataformList.instrument = FuturesArray(0).Trim
                         If FuturesArray(4).Trim = "CE" OrElse FuturesArray(4).Trim = "PE" Then
-                            structDataformList.option_typ = "CE"
+                            structDataformList.option_typ = FuturesArray(4).Trim
                         ElseIf FuturesArray(4).Trim = "OPTSTK" OrElse FuturesArray(4).Trim = "OPTIDX" Then
                             structDataformList.option_typ = "OPTSTK"
                         End If

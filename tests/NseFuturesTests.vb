@@ -24,7 +24,7 @@ Public Class NseFuturesTests
 
     ' The stand-in's rows for the day that the form keeps, in the default EOD layout (columns 0,1,3..8):
     ' TIMESTAMP as en-IN text + ":00" for the nearest expiry of the traded rows, ":30" for 1-44 days
-    ' later (+ type and strike for the option symbols), INSTRUMENT, EXPIRY_DT, type (CE for CE and PE),
+    ' later (+ type and strike for the option symbols), INSTRUMENT, EXPIRY_DT, type (CE or PE),
     ' OPEN, HIGH, LOW, SETTLE_PR. Untraded rows, later expiries and other symbols are dropped.
     Private Shared Function ExpectedRows(ByVal day As Date) As String()
         Dim traded = File.ReadAllLines(SiteData("nse-derivatives/fo-bhav.csv")).Skip(1).Select(Function(l) l.Split(","c)).
@@ -35,7 +35,7 @@ Public Class NseFuturesTests
             Dim days As Integer = (Date.Parse(f(2), India) - nearest).Days
             Dim isOption As Boolean = f(1) = "IDOPT" OrElse f(1) = "CNXOPT"
             If days >= 45 OrElse Not (isOption OrElse f(1) = "IDFUT" OrElse f(1) = "CNXNIFTY") Then Continue For
-            Dim type As String = If(f(4) = "CE" OrElse f(4) = "PE", "CE", "")
+            Dim type As String = If(f(4) = "CE" OrElse f(4) = "PE", f(4), "")
             Dim stamp As String = Date.Parse(f(14), India).ToString(India) & If(days = 0, ":00", ":30") & ":00:00.000" &
                 If(isOption, type & Decimal.Parse(f(3), India).ToString(India), "")
             rows.Add(String.Join(AppSettings.eDelimiter, {stamp, f(0), Date.Parse(f(2), India).ToString(India), type}.
