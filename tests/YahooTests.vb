@@ -1,0 +1,82 @@
+Imports System.Globalization
+
+Public Class YahooTests
+
+    ''' <summary>
+    ''' The rows expected for a ticker at 1 or 5 minutes, by the default intraday layout: the
+    ''' stand-in's one-minute bars (exchange-local times), made into bars of that many minutes. The
+    ''' program keeps only bars whose time of day is at least the exchange's offset taken as a time
+    ''' of day (05:00 for -18000).
+    ''' </summary>
+    Private Shared Function Expected(ByVal ticker As String, ByVal minutes As Integer) As String()
+        Dim inv As CultureInfo = CultureInfo.InvariantCulture
+        Dim offset As Integer = CInt(File.ReadAllLines(SiteData("yahoo/tickers.csv")).Select(Function(l) l.Split(","c)).Single(Function(f) f(0) = ticker)(2))
+        Dim earliest As TimeSpan = TimeSpan.FromSeconds(Math.Abs(offset))
+        Return File.ReadAllLines(SiteData("yahoo/bars.csv")).Skip(1).Select(Function(l) l.Split(","c)).
+            Where(Function(f) f(0) = ticker).
+            GroupBy(Function(f)
+                        Dim t As Date = Date.ParseExact(f(1), "yyyy-MM-dd HH:mm", inv)
+                        Return t.AddMinutes(-(t.Minute Mod minutes))
+                    End Function).
+            Where(Function(g) g.Key.TimeOfDay >= earliest).
+            Select(Function(g) String.Format(New CultureInfo("en-IN"), "{0},{1:yyyyMMdd},{1:HH:mm:ss},{2},{3},{4},{5},{6}", ticker, g.Key,
+                                             Decimal.Parse(g.First()(2), inv), g.Max(Function(f) Decimal.Parse(f(3), inv)),
+                                             g.Min(Function(f) Decimal.Parse(f(4), inv)), Decimal.Parse(g.Last()(5), inv),
+                                             g.Sum(Function(f) Long.Parse(f(6))))).
+            ToArray()
+    End Function
+
+    Private Shared Function OpenYahoo(ByVal main As frmMain) As frmYahooOneMinute
+        main.YahooToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Return Child(Of frmYahooOneMinute)(main)
+    End Function
+
+    Private Shared Sub Download(ByVal form As frmYahooOneMinute, ByVal button As RadioButton)
+        button.Checked = True
+        form.btnYahooDownload.PerformClick()
+        WaitFor(Function() Not form.bwYahooOne.IsBusy)
+        Assert.Equal("Completed Operations...", form.lblYahooOneMsg.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OneAndFiveMinuteRunsWriteTheStandInsBarsOfEachListedTicker()
+        Using main As frmMain = StartMain()
+            AppSettings.YahooOnePath = NewFolder()
+            AppSettings.YahooFivePath = NewFolder()
+            Dim form As frmYahooOneMinute = OpenYahoo(main)
+            For Each run In {Tuple.Create(form.rbYahooOneMin, 1, AppSettings.YahooOnePath, "YahooOneMinuteTickers.txt"),
+                             Tuple.Create(form.rbYahooFiveMin, 5, AppSettings.YahooFivePath, "YahooFiveMinuteTickers.txt")}
+                Download(form, run.Item1)
+                Dim tickers As String() = File.ReadAllLines(Path.Combine(Application.StartupPath, run.Item4))
+                Assert.Equal(tickers.Select(Function(t) t & ".txt").OrderBy(Function(n) n), Directory.GetFiles(run.Item3).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n))
+                For Each ticker In tickers
+                    Assert.Equal(Expected(ticker, run.Item2), File.ReadAllLines(Path.Combine(run.Item3, ticker & ".txt")))
+                Next
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnUnknownTickerIsLoggedAndPassedOverAndTheHeaderLineLeadsEachFile()
+        Dim list As String = Path.Combine(Application.StartupPath, "YahooFiveMinuteTickers.txt")
+        Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
+        Dim shipped As String = File.ReadAllText(list)
+        Dim logged As Integer = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        Try
+            File.WriteAllText(list, "NOSUCH" & vbLf & "MSFT" & vbLf)
+            Using main As frmMain = StartMain()
+                AppSettings.YahooFivePath = NewFolder()
+                AppSettings.iAppendHeader = True
+                AppSettings.iHeaderString = "Ticker,Date,Time,Open,High,Low,Close,Volume"
+                Download(OpenYahoo(main), Child(Of frmYahooOneMinute)(main).rbYahooFiveMin)
+                Assert.Equal({Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")}, Directory.GetFiles(AppSettings.YahooFivePath))
+                Assert.Equal({AppSettings.iHeaderString}.Concat(Expected("MSFT", 5)), File.ReadAllLines(Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")))
+                Assert.Matches("^\S+ \S+\tNOSUCH\t.*404.*\r\n$", File.ReadAllText(log).Substring(logged))
+            End Using
+        Finally
+            File.WriteAllText(list, shipped)
+        End Try
+    End Sub
+
+End Class
