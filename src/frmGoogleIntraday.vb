@@ -138,6 +138,7 @@ Public Class frmGoogleIntraday
                 End If
             End If
         End While
+        vReader.Close()
     End Sub
 
     ''' <summary>
