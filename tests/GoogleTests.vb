@@ -4,11 +4,6 @@ Public Class GoogleTests
 
     ''' <summary>Opens Download > Intraday Data > Google, picks the days, presses Start and waits.</summary>
     Private Shared Function Download(ByVal main As frmMain, ByVal days As Integer) As frmGoogleIntraday
-        ' Under Mono a settings Save (the window's Load makes one) stores each setting not yet read
-        ' as empty, so every setting is read first.
-        For Each setting As Configuration.SettingsProperty In AppSettings.Properties
-            Dim value As Object = AppSettings(setting.Name)
-        Next
         main.GoogleToolStripMenuItem.PerformClick()
         Application.DoEvents()
         Dim form As frmGoogleIntraday = Child(Of frmGoogleIntraday)(main)
