@@ -68,25 +68,19 @@ Public Class GoogleTests
 
     <Fact>
     Public Sub ASymbolTheSiteLacksIsLoggedAndPassedOver()
-        Dim list As String = Path.Combine(Application.StartupPath, "SymbolDirectory", "NSEList.txt")
-        Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
-        Dim shipped As String = File.ReadAllText(list)
-        Dim logged As Integer = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
-        Try
-            File.WriteAllText(list, "NOSUCH,NSE" & vbCrLf & "INFY,NSE" & vbCrLf)
-            Using main As frmMain = StartMain()
-                Dim folder As String = NewFolder()
-                AppSettings.GoogleIntraPath = folder
-                Download(main, 1)
-                Assert.Equal({"INFY.txt"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).ToArray())
-                Assert.Equal(Expected("INFY", 1, TimeSpan.MaxValue), File.ReadAllLines(Path.Combine(folder, "INFY.txt")))
-                Dim entry As String = File.ReadAllLines(log).Skip(logged).Single()
-                Assert.Contains(vbTab & "NOSUCH" & vbTab, entry)
-                Assert.Contains("404", entry)
-            End Using
-        Finally
-            File.WriteAllText(list, shipped)
-        End Try
+        WithFile(Path.Combine("SymbolDirectory", "NSEList.txt"), "NOSUCH,NSE" & vbCrLf & "INFY,NSE" & vbCrLf,
+                 Sub()
+                     Using main As frmMain = StartMain()
+                         Dim folder As String = NewFolder()
+                         AppSettings.GoogleIntraPath = folder
+                         Dim logged As String() = LoggedDuring(Sub() Download(main, 1))
+                         Assert.Equal({"INFY.txt"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).ToArray())
+                         Assert.Equal(Expected("INFY", 1, TimeSpan.MaxValue), File.ReadAllLines(Path.Combine(folder, "INFY.txt")))
+                         Dim entry As String = logged.Single()
+                         Assert.Contains(vbTab & "NOSUCH" & vbTab, entry)
+                         Assert.Contains("404", entry)
+                     End Using
+                 End Sub)
     End Sub
 
 End Class

@@ -61,6 +61,32 @@ Module Harness
         Return closed
     End Function
 
+    ''' <summary>
+    ''' The lines that the program adds to its error log (ErrorLog.txt beside the executable) while
+    ''' the action runs.
+    ''' </summary>
+    Public Function LoggedDuring(ByVal action As Action) As String()
+        Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
+        Dim before As Integer = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
+        action()
+        Return If(File.Exists(log), File.ReadAllLines(log).Skip(before).ToArray(), New String() {})
+    End Function
+
+    ''' <summary>
+    ''' Runs the action while the named file beside the executable holds the text, then puts the
+    ''' shipped file back.
+    ''' </summary>
+    Public Sub WithFile(ByVal name As String, ByVal text As String, ByVal action As Action)
+        Dim shippedFile As String = Path.Combine(Application.StartupPath, name)
+        Dim shipped As String = File.ReadAllText(shippedFile)
+        Try
+            File.WriteAllText(shippedFile, text)
+            action()
+        Finally
+            File.WriteAllText(shippedFile, shipped)
+        End Try
+    End Sub
+
     ''' <summary>The path of a data file of the stand-in sites (stubs/Sites/data).</summary>
     Public Function SiteData(ByVal name As String) As String
         Return Path.GetFullPath(Path.Combine(Application.StartupPath, "..", "..", "..", "..", "stubs", "Sites", "data", name))

@@ -9,15 +9,15 @@ Public Class McxTests
         Dim last As New Date(2013, 3, 28)
         Using main As frmMain = StartMain()
             AppSettings.MCXEodPath = NewFolder()
-            Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
-            Dim logged As Integer = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
             main.MCXEODToolStripMenuItem.PerformClick()
             Application.DoEvents()
             Dim form As frmMCXEod = Child(Of frmMCXEod)(main)
             form.dtpMCXEodStart.Value = first
             form.dtpMCXEodEnd.Value = last
-            form.btnMCXEodDownload.PerformClick()
-            WaitFor(Function() Not form.bwMCXEod.IsBusy)
+            Dim logged As String() = LoggedDuring(Sub()
+                                                      form.btnMCXEodDownload.PerformClick()
+                                                      WaitFor(Function() Not form.bwMCXEod.IsBusy)
+                                                  End Sub)
             Assert.Equal("Completed", form.lblMCXEodLabel.Text)
 
             ' Per day and symbol the contract of the nearest expiry, written only if it traded.
@@ -42,7 +42,7 @@ Public Class McxTests
 
             ' The day without data (27 March) is logged by its date and passed over.
             Dim missing As String = New Date(2013, 3, 27).ToString("d", New CultureInfo("en-IN"))
-            Assert.Contains(File.ReadAllLines(log).Skip(logged), Function(l) l.Contains(missing))
+            Assert.Contains(logged, Function(l) l.Contains(missing))
         End Using
     End Sub
 

@@ -47,9 +47,8 @@ Public Class NseEodTests
     <Fact>
     Public Sub BhavcopyWritesEachDayTheSiteHasWithItsCountsAndLogsTheMissingDay()
         Dim first As New Date(2013, 3, 4), last As New Date(2013, 3, 7)
-        Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
-        Dim logged As Integer = If(File.Exists(log), File.ReadAllText(log).Length, 0)
-        Dim folder As String = Download(True, first, last)
+        Dim folder As String = Nothing
+        Dim logged As String() = LoggedDuring(Sub() folder = Download(True, first, last))
 
         Dim have As List(Of Tuple(Of Date, String()())) = Days(first, last)
         Assert.Equal(have.Select(Function(d) d.Item1.ToString("yyyyMMdd") & ".txt"), Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
@@ -74,8 +73,7 @@ Public Class NseEodTests
 
         Dim missing As List(Of Date) = Enumerable.Range(0, 4).Select(Function(i) first.AddDays(i)).Where(Function(d) Not have.Any(Function(h) h.Item1 = d)).ToList()
         Assert.NotEmpty(missing)
-        Dim newLog As String = File.ReadAllText(log).Substring(logged)
-        Assert.All(missing, Sub(d) Assert.Contains(d.ToString("dd-MM-yyyy"), newLog))
+        Assert.All(missing, Sub(d) Assert.Contains(logged, Function(l) l.Contains(d.ToString("dd-MM-yyyy"))))
     End Sub
 
     <Fact>

@@ -61,14 +61,12 @@ Public Class NseFuturesTests
 
     <Fact>
     Public Sub ADayWithNoArchiveIsLoggedAndPassedOver()
-        Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
-        Dim before As Integer = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
         Using main As frmMain = StartMain()
             Dim missing As New Date(2013, 3, 4)
-            Dim folder As String = Download(main, missing, missing.AddDays(1))
+            Dim folder As String = Nothing
+            Dim added As String() = LoggedDuring(Sub() folder = Download(main, missing, missing.AddDays(1)))
             Assert.False(File.Exists(DayFile(folder, missing)))
             Assert.True(File.Exists(DayFile(folder, missing.AddDays(1))))
-            Dim added As String() = File.ReadAllLines(log).Skip(before).ToArray()
             Assert.Single(added)
             Assert.Contains(vbTab & missing.ToString("d", India) & vbTab, added(0))
             Assert.Contains("404", added(0))

@@ -59,24 +59,18 @@ Public Class YahooTests
 
     <Fact>
     Public Sub AnUnknownTickerIsLoggedAndPassedOverAndTheHeaderLineLeadsEachFile()
-        Dim list As String = Path.Combine(Application.StartupPath, "YahooFiveMinuteTickers.txt")
-        Dim log As String = Path.Combine(Application.StartupPath, "ErrorLog.txt")
-        Dim shipped As String = File.ReadAllText(list)
-        Dim logged As Integer = If(File.Exists(log), File.ReadAllText(log).Length, 0)
-        Try
-            File.WriteAllText(list, "NOSUCH" & vbLf & "MSFT" & vbLf)
-            Using main As frmMain = StartMain()
-                AppSettings.YahooFivePath = NewFolder()
-                AppSettings.iAppendHeader = True
-                AppSettings.iHeaderString = "Ticker,Date,Time,Open,High,Low,Close,Volume"
-                Download(OpenYahoo(main), Child(Of frmYahooOneMinute)(main).rbYahooFiveMin)
-                Assert.Equal({Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")}, Directory.GetFiles(AppSettings.YahooFivePath))
-                Assert.Equal({AppSettings.iHeaderString}.Concat(Expected("MSFT", 5)), File.ReadAllLines(Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")))
-                Assert.Matches("^\S+ \S+\tNOSUCH\t.*404.*\r\n$", File.ReadAllText(log).Substring(logged))
-            End Using
-        Finally
-            File.WriteAllText(list, shipped)
-        End Try
+        WithFile("YahooFiveMinuteTickers.txt", "NOSUCH" & vbLf & "MSFT" & vbLf,
+                 Sub()
+                     Using main As frmMain = StartMain()
+                         AppSettings.YahooFivePath = NewFolder()
+                         AppSettings.iAppendHeader = True
+                         AppSettings.iHeaderString = "Ticker,Date,Time,Open,High,Low,Close,Volume"
+                         Dim logged As String() = LoggedDuring(Sub() Download(OpenYahoo(main), Child(Of frmYahooOneMinute)(main).rbYahooFiveMin))
+                         Assert.Equal({Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")}, Directory.GetFiles(AppSettings.YahooFivePath))
+                         Assert.Equal({AppSettings.iHeaderString}.Concat(Expected("MSFT", 5)), File.ReadAllLines(Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")))
+                         Assert.Matches("^\S+ \S+\tNOSUCH\t.*404.*$", logged.Single())
+                     End Using
+                 End Sub)
     End Sub
 
 End Class
