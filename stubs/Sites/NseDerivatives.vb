@@ -1,6 +1,5 @@
 ' Stands in for NSE India's derivatives bhavcopy archives (www.nseindia.com); not part of the product.
 Imports System.Globalization
-Imports System.IO.Compression
 Imports System.Text
 
 Public Module NseDerivatives
@@ -10,15 +9,9 @@ Public Module NseDerivatives
     ' each row ending with a comma as NSE's do; 404 for a day the data holds nothing for.
     <Site("www.nseindia.com", "/content/historical/DERIVATIVES/")>
     Public Function FoBhavcopy(req As SiteRequest) As SiteReply
-        Dim name = req.Path.Substring(req.Path.LastIndexOf("/"c) + 1)
-        Dim day As Date
-        If Not name.StartsWith("fo") OrElse Not name.EndsWith("bhav.csv.zip") OrElse
-           Not Date.TryParseExact(name.Substring(2, name.Length - 14), "ddMMMyyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, day) Then
-            Return SiteReply.NotFound()
-        End If
-        Dim stamp = day.ToString("ddMMMyyyy", CultureInfo.InvariantCulture).ToUpperInvariant()
-        Dim expected = "/content/historical/DERIVATIVES/" & day.Year & "/" & stamp.Substring(2, 3) & "/fo" & stamp & "bhav.csv.zip"
-        If req.Path <> expected Then Return SiteReply.NotFound()
+        Dim archive = SiteReply.ArchiveDay(req, "DERIVATIVES", "fo")
+        If archive Is Nothing Then Return SiteReply.NotFound()
+        Dim day As Date = archive.Value
 
         Dim lines = IO.File.ReadAllLines(SiteData.File("nse-derivatives/fo-bhav.csv"))
         Dim csv As New StringBuilder(lines(0) & "," & vbLf)
@@ -32,14 +25,7 @@ Public Module NseDerivatives
         Next
         If rows = 0 Then Return SiteReply.NotFound()
 
-        Using buffer As New IO.MemoryStream()
-            Using zip As New ZipArchive(buffer, ZipArchiveMode.Create, True)
-                Using entry = New IO.StreamWriter(zip.CreateEntry("fo" & stamp & "bhav.csv").Open())
-                    entry.Write(csv.ToString())
-                End Using
-            End Using
-            Return SiteReply.Bytes(buffer.ToArray(), "application/zip")
-        End Using
+        Return SiteReply.Zip("fo" & day.ToString("ddMMMyyyy", CultureInfo.InvariantCulture).ToUpperInvariant() & "bhav.csv", csv.ToString())
     End Function
 
 End Module

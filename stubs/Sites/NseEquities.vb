@@ -3,7 +3,6 @@
 ' SYMBOL,SERIES,OPEN,HIGH,LOW,CLOSE,LAST,PREVCLOSE,TOTTRDQTY,TOTTRDVAL,TIMESTAMP,TOTALTRADES).
 Imports System.Globalization
 Imports System.IO
-Imports System.IO.Compression
 Imports System.Text
 
 Public Module NseEquities
@@ -20,27 +19,11 @@ Public Module NseEquities
     ' GET /content/historical/EQUITIES/2013/MAR/cm04MAR2013bhav.csv.zip: a zip holding cm04MAR2013bhav.csv.
     <Site("www.nseindia.com", "/content/historical/EQUITIES/")>
     Public Function Bhavcopy(req As SiteRequest) As SiteReply
-        Dim name = req.Path.Substring(req.Path.LastIndexOf("/"c) + 1)
-        Dim d As Date
-        If Not name.StartsWith("cm") OrElse Not name.EndsWith("bhav.csv.zip") OrElse
-           Not Date.TryParseExact(name.Substring(2, name.Length - 14), "ddMMMyyyy", Inv, DateTimeStyles.None, d) Then
-            Return SiteReply.NotFound()
-        End If
-        Dim entry = "cm" & d.ToString("ddMMMyyyy", Inv).ToUpperInvariant() & "bhav.csv"
-        If req.Path <> $"/content/historical/EQUITIES/{d.Year}/{d.ToString("MMM", Inv).ToUpperInvariant()}/{entry}.zip" Then Return SiteReply.NotFound()
-        Dim rows = Day(d)
+        Dim d = SiteReply.ArchiveDay(req, "EQUITIES", "cm")
+        If d Is Nothing Then Return SiteReply.NotFound()
+        Dim rows = Day(d.Value)
         If rows Is Nothing Then Return SiteReply.NotFound()
-        Using ms As New MemoryStream()
-            Using zip As New ZipArchive(ms, ZipArchiveMode.Create, True)
-                Using w As New StreamWriter(zip.CreateEntry(entry).Open(), New UTF8Encoding(False))
-                    w.NewLine = vbLf
-                    For Each r In rows
-                        w.WriteLine(r)
-                    Next
-                End Using
-            End Using
-            Return SiteReply.Bytes(ms.ToArray(), "application/zip")
-        End Using
+        Return SiteReply.Zip("cm" & d.Value.ToString("ddMMMyyyy", Inv).ToUpperInvariant() & "bhav.csv", String.Join(vbLf, rows) & vbLf)
     End Function
 
     ' POST /products/dynaContent/equities/equities/: opens a session (the cookie the history asks for).

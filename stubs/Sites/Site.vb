@@ -74,6 +74,32 @@ Public Class SiteReply
         Return New SiteReply With {.Body = b, .ContentType = contentType}
     End Function
 
+    ' A zip archive holding one entry with the text (UTF-8).
+    Public Shared Function Zip(entryName As String, text As String) As SiteReply
+        Using buffer As New MemoryStream()
+            Using archive As New Compression.ZipArchive(buffer, Compression.ZipArchiveMode.Create, True)
+                Using entry As New StreamWriter(archive.CreateEntry(entryName).Open(), New UTF8Encoding(False))
+                    entry.Write(text)
+                End Using
+            End Using
+            Return Bytes(buffer.ToArray(), "application/zip")
+        End Using
+    End Function
+
+    ' The day of an NSE bhavcopy archive request, /content/historical/<section>/<yyyy>/<MMM>/
+    ' <prefix><ddMMMyyyy>bhav.csv.zip (month in capitals); Nothing for any other path.
+    Public Shared Function ArchiveDay(req As SiteRequest, section As String, prefix As String) As Date?
+        Dim name = req.Path.Substring(req.Path.LastIndexOf("/"c) + 1)
+        Dim day As Date
+        If Not name.StartsWith(prefix) OrElse Not name.EndsWith("bhav.csv.zip") OrElse
+           Not Date.TryParseExact(name.Substring(prefix.Length, name.Length - prefix.Length - 12), "ddMMMyyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, day) Then
+            Return Nothing
+        End If
+        Dim stamp = day.ToString("ddMMMyyyy", Globalization.CultureInfo.InvariantCulture).ToUpperInvariant()
+        If req.Path <> $"/content/historical/{section}/{day.Year}/{stamp.Substring(2, 3)}/{prefix}{stamp}bhav.csv.zip" Then Return Nothing
+        Return day
+    End Function
+
     ' 404 with a short text body.
     Public Shared Function NotFound() As SiteReply
         Dim r = Text("Not Found")
