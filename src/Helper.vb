@@ -46,6 +46,18 @@ Module Helper
         Return d
     End Function
 
+    ''' <summary>
+    ''' The intraday column delimiter: the names that Settings > Intraday lists, COMMA and SPACE, as
+    ''' their characters; a typed delimiter as it is.
+    ''' </summary>
+    Public Function IntradayDelimiter() As String
+        Select Case My.Settings.iDelimiter
+            Case "COMMA" : Return ","
+            Case "SPACE" : Return " "
+            Case Else : Return My.Settings.iDelimiter
+        End Select
+    End Function
+
     Public Function ReadSettingsDate() As String
         Return My.Settings.iFilterDataTime.ToString()
     End Function

@@ -40,21 +40,21 @@ Public Class frmGoogleIntraday
     ''' </summary>
     Private Sub AppendColumnName(ByVal iColumn As Integer, ByVal sb As StringBuilder)
         If iColumn = 0 Then
-            sb.Append("{0}" & My.Settings.iDelimiter)
+            sb.Append("{0}" & IntradayDelimiter())
         ElseIf iColumn = 1 Then
-            sb.Append("{1:" & My.Settings.iDateFormatString & "}" & My.Settings.iDelimiter)
+            sb.Append("{1:" & My.Settings.iDateFormatString & "}" & IntradayDelimiter())
         ElseIf iColumn = 2 Then
-            sb.Append("{1:" & My.Settings.iTimeFormatString & "}" & My.Settings.iDelimiter)
+            sb.Append("{1:" & My.Settings.iTimeFormatString & "}" & IntradayDelimiter())
         ElseIf iColumn = 3 Then
-            sb.Append("{2}" & My.Settings.iDelimiter)
+            sb.Append("{2}" & IntradayDelimiter())
         ElseIf iColumn = 4 Then
-            sb.Append("{3}" & My.Settings.iDelimiter)
+            sb.Append("{3}" & IntradayDelimiter())
         ElseIf iColumn = 5 Then
-            sb.Append("{4}" & My.Settings.iDelimiter)
+            sb.Append("{4}" & IntradayDelimiter())
         ElseIf iColumn = 6 Then
-            sb.Append("{5}" & My.Settings.iDelimiter)
+            sb.Append("{5}" & IntradayDelimiter())
         ElseIf iColumn = 7 Then
-            sb.Append("{6}" & My.Settings.iDelimiter)
+            sb.Append("{6}" & IntradayDelimiter())
         End If
     End Sub
 

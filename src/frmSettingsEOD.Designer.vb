@@ -141,7 +141,7 @@ Partial Class frmSettingsEOD
         'cbEodDateFormat
         '
         Me.cbEodDateFormat.FormattingEnabled = True
-        Me.cbEodDateFormat.Items.AddRange(New Object() {"none", "dd-mm-yyyy", "yyyymmdd", "dd-MMM-yyyy"})
+        Me.cbEodDateFormat.Items.AddRange(New Object() {"none", "dd-MM-yyyy", "yyyyMMdd", "dd-MMM-yyyy"})
         Me.cbEodDateFormat.Location = New System.Drawing.Point(131, 70)
         Me.cbEodDateFormat.Name = "cbEodDateFormat"
         Me.cbEodDateFormat.Size = New System.Drawing.Size(101, 21)

@@ -34,21 +34,21 @@ Public Class frmYahooOneMinute
     ''' </summary>
     Private Sub BuildHeader(ByVal iC As Integer, ByVal hD As System.Text.StringBuilder)
         If iC = 0 Then
-            hD.Append("{0}" & My.Settings.iDelimiter)
+            hD.Append("{0}" & IntradayDelimiter())
         ElseIf iC = 1 Then
-            hD.Append("{1:" & My.Settings.iDateFormatString & "}" & My.Settings.iDelimiter)
+            hD.Append("{1:" & My.Settings.iDateFormatString & "}" & IntradayDelimiter())
         ElseIf iC = 2 Then
-            hD.Append("{1:" & My.Settings.iTimeFormatString & "}" & My.Settings.iDelimiter)
+            hD.Append("{1:" & My.Settings.iTimeFormatString & "}" & IntradayDelimiter())
         ElseIf iC = 3 Then
-            hD.Append("{2}" & My.Settings.iDelimiter)
+            hD.Append("{2}" & IntradayDelimiter())
         ElseIf iC = 4 Then
-            hD.Append("{3}" & My.Settings.iDelimiter)
+            hD.Append("{3}" & IntradayDelimiter())
         ElseIf iC = 5 Then
-            hD.Append("{4}" & My.Settings.iDelimiter)
+            hD.Append("{4}" & IntradayDelimiter())
         ElseIf iC = 6 Then
-            hD.Append("{5}" & My.Settings.iDelimiter)
+            hD.Append("{5}" & IntradayDelimiter())
         ElseIf iC = 7 Then
-            hD.Append("{6}" & My.Settings.iDelimiter)
+            hD.Append("{6}" & IntradayDelimiter())
         Else
             'nothing to add -- not a filed we know about.
         End If

@@ -3,7 +3,7 @@ Public Class GoogleTests
     Private Shared ReadOnly India As New Globalization.CultureInfo("en-IN")
 
     ''' <summary>Opens Download > Intraday Data > Google, picks the days, presses Start and waits.</summary>
-    Private Shared Function Download(ByVal main As frmMain, ByVal days As Integer) As frmGoogleIntraday
+    Friend Shared Function Download(ByVal main As frmMain, ByVal days As Integer) As frmGoogleIntraday
         main.GoogleToolStripMenuItem.PerformClick()
         Application.DoEvents()
         Dim form As frmGoogleIntraday = Child(Of frmGoogleIntraday)(main)

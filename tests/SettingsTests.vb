@@ -130,4 +130,27 @@ Public Class SettingsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheListedDelimiterWritesACommaAndTheListedDateFormatsWriteTheMonth()
+        Using main As frmMain = StartMain()
+            AppSettings.GoogleIntraPath = NewFolder()
+            OpenIntraday(main).btnIntraGeneralDefault.PerformClick()
+            GoogleTests.Download(main, 1)
+            Assert.All(File.ReadAllLines(Path.Combine(AppSettings.GoogleIntraPath, "INFY.CSV")), Sub(r) Assert.Matches("^INFY,2013\d{4},\d\d:\d\d:\d\d(,[\d.]+){5}$", r))
+
+            AppSettings.NseEodPath = NewFolder()
+            Dim settings As frmSettingsEOD = OpenEod(main)
+            settings.cbEodDateFormat.SelectedIndex = 1
+            settings.btnEodGeneralSave.PerformClick()
+            main.NSEEODToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim form As frmNseEod = Child(Of frmNseEod)(main)
+            form.dtpNSEStartDate.Value = New Date(2013, 3, 5)
+            form.dtpNseEndDate.Value = New Date(2013, 3, 5)
+            form.btnDownload.PerformClick()
+            WaitFor(Function() Not form.bwNseEod.IsBusy)
+            Assert.All(File.ReadAllLines(Path.Combine(AppSettings.NseEodPath, "20130305.txt")), Sub(r) Assert.Matches("^\w+,05-03-2013,", r))
+        End Using
+    End Sub
+
 End Class
