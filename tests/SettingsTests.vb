@@ -153,4 +153,39 @@ Public Class SettingsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Presses the browse button with the folder dialog set on the folder, presses the dialog's OK
+    ''' from a timer, and returns how many message boxes the choice raised.
+    ''' </summary>
+    Private Shared Function Browse(ByVal form As frmSettingsPath, ByVal button As Button, ByVal folder As String) As Integer
+        form.fbdSettingsPath.SelectedPath = folder
+        Using timer As New Windows.Forms.Timer()
+            timer.Interval = 200
+            AddHandler timer.Tick, Sub()
+                                       For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Browse For Folder").ToList()
+                                           CType(dialog.AcceptButton, Button).PerformClick()
+                                       Next
+                                   End Sub
+            timer.Start()
+            Return ClosingMessageBoxes(Sub() button.PerformClick())
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub DataPathSavesEachBrowsedFolderAndRefusesOneChosenForAnotherSource()
+        Using main As frmMain = StartMain()
+            main.SelectDataPathToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim form As frmSettingsPath = Child(Of frmSettingsPath)(main)
+            Dim yahoo As String = NewFolder(), google As String = NewFolder()
+            Assert.Equal(0, Browse(form, form.btnBrowseYahooOne, yahoo))
+            Assert.Equal(0, Browse(form, form.btnBrowseGoogleIntraday, google))
+            Assert.Equal(1, Browse(form, form.btnBrowseMCXEod, yahoo))
+
+            AppSettings.Reload()
+            Assert.Equal({yahoo, google, ""}, {form.txtYahooOneMin.Text, form.txtGoogleIntraday.Text, form.txtMCXEod.Text})
+            Assert.Equal({yahoo, google, ""}, {AppSettings.YahooOnePath, AppSettings.GoogleIntraPath, AppSettings.MCXEodPath})
+        End Using
+    End Sub
+
 End Class
