@@ -13,18 +13,23 @@ Public Class NseEodTests
             AppSettings.NseEodPath = folder
             AppSettings.eAppendHeader = header <> ""
             AppSettings.eHeaderString = header
-            main.NSEEODToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim form As frmNseEod = Child(Of frmNseEod)(main)
-            If bhavcopy Then form.rbNSEBhavcopy.Checked = True Else form.rbNseIndices.Checked = True
-            form.dtpNSEStartDate.Value = first
-            form.dtpNseEndDate.Value = last
-            form.btnDownload.PerformClick()
-            WaitFor(Function() Not form.bwNseEod.IsBusy)
-            Assert.Equal("Operation Completed", form.lblNseEodLabel.Text)
+            Run(main, bhavcopy, first, last)
             Return folder
         End Using
     End Function
+
+    ' Opens Download > EOD Data > NSE EOD, picks the choice and the dates, presses Download and waits.
+    Friend Shared Sub Run(ByVal main As frmMain, ByVal bhavcopy As Boolean, ByVal first As Date, ByVal last As Date)
+        main.NSEEODToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim form As frmNseEod = Child(Of frmNseEod)(main)
+        If bhavcopy Then form.rbNSEBhavcopy.Checked = True Else form.rbNseIndices.Checked = True
+        form.dtpNSEStartDate.Value = first
+        form.dtpNseEndDate.Value = last
+        form.btnDownload.PerformClick()
+        WaitFor(Function() Not form.bwNseEod.IsBusy)
+        Assert.Equal("Operation Completed", form.lblNseEodLabel.Text)
+    End Sub
 
     Private Shared Function Row(ByVal symbol As String, ByVal day As Date, ByVal o As Decimal, ByVal h As Decimal, ByVal l As Decimal, ByVal c As Decimal, ByVal volume As Integer) As String
         Return String.Format(India, Layout, symbol, day, o, h, l, c, volume, 0)

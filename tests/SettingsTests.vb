@@ -142,13 +142,7 @@ Public Class SettingsTests
             Dim settings As frmSettingsEOD = OpenEod(main)
             settings.cbEodDateFormat.SelectedIndex = 1
             settings.btnEodGeneralSave.PerformClick()
-            main.NSEEODToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim form As frmNseEod = Child(Of frmNseEod)(main)
-            form.dtpNSEStartDate.Value = New Date(2013, 3, 5)
-            form.dtpNseEndDate.Value = New Date(2013, 3, 5)
-            form.btnDownload.PerformClick()
-            WaitFor(Function() Not form.bwNseEod.IsBusy)
+            NseEodTests.Run(main, True, New Date(2013, 3, 5), New Date(2013, 3, 5))
             Assert.All(File.ReadAllLines(Path.Combine(AppSettings.NseEodPath, "20130305.txt")), Sub(r) Assert.Matches("^\w+,05-03-2013,", r))
         End Using
     End Sub
