@@ -147,30 +147,36 @@ Public Class frmGoogleIntraday
     ''' </summary>
     Private Sub DESC(ByVal sSymbol As String, ByVal sExchange As String, ByVal bwGoogleIntraday As System.ComponentModel.DoWorkEventArgs)
         Dim currentDateTime As DateTime
-        ' The old file is removed before the request, so a failed download leaves no stale file
-        ' for this symbol.
-        If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
-            File.Delete(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
-        End If
 
         Dim response As HttpWebResponse = Nothing
+        Dim reader As StreamReader = Nothing
+        Dim writer As StreamWriter = Nothing
         Try
+            ' The old file is removed before the request, so a failed download leaves no stale file
+            ' for this symbol.
+            If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
+                File.Delete(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+            End If
+
             ' i=60 asks for 60-second bars, and p asks for that many days.
             Dim request As HttpWebRequest = CType(WebRequest.Create("http://www.google.com/finance/getprices?q=" & sSymbol & "&x=" & sExchange & "&i=60&p=" & _
                 DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).Days().ToString & "d&f=d,h,c,o,l,v"), HttpWebRequest)
             response = CType(request.GetResponse, HttpWebResponse)
-            Dim reader As New StreamReader(response.GetResponseStream)
+            reader = New StreamReader(response.GetResponseStream)
 
-            ' The first five response lines are skipped unread. If the sixth line contains
-            ' TIMEZONE_OFFSET, one more line is skipped, and the next line must then be
-            ' "INTERVAL=n". A non-number there throws, and the catch below logs it.
+            ' The first five response lines are skipped unread. If the sixth line is
+            ' "TIMEZONE_OFFSET=n", n is the exchange's offset from UTC in minutes and one more line
+            ' is skipped. The next line must then be "INTERVAL=n". A non-number there throws, and
+            ' the catch below logs it.
             reader.ReadLine()
             reader.ReadLine()
             reader.ReadLine()
             reader.ReadLine()
             reader.ReadLine()
             Dim item As String = reader.ReadLine
+            Dim iTimezoneOffsetInMinutes As Int32 = 0
             If item.Contains("TIMEZONE_OFFSET") Then
+                iTimezoneOffsetInMinutes = CType(item.Trim.Replace("TIMEZONE_OFFSET=", String.Empty), Int32)
                 reader.ReadLine()
             End If
 
@@ -178,7 +184,7 @@ Public Class frmGoogleIntraday
 
             iDurationInMinutes = CType(reader.ReadLine.Trim.Replace("INTERVAL=", String.Empty), Int32)
 
-            Dim writer As New StreamWriter(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+            writer = New StreamWriter(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
 
             If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).AppendHeader AndAlso Not DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).iHeaderString() = String.Empty Then
                 writer.WriteLine(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).iHeaderString)
@@ -188,9 +194,10 @@ Public Class frmGoogleIntraday
 
                 Dim sThe20ByteLineSplitArray As String() = reader.ReadLine().Split(","c)
 
-                ' A row whose first field starts with "a" holds an absolute Unix time in seconds.
-                ' Every other row holds a count added as minutes to the last "a" row's time, which
-                ' is why currentDateTime is declared outside the loop.
+                ' A row whose first field starts with "a" holds an absolute Unix time in seconds,
+                ' taken to the exchange's local time by the time zone offset. Every other row
+                ' holds a count added as minutes to the last "a" row's time, which is why
+                ' currentDateTime is declared outside the loop.
                 If sThe20ByteLineSplitArray(0).StartsWith("a") Then
 
 
@@ -198,7 +205,7 @@ Public Class frmGoogleIntraday
 
                     Dim newBaseTime As DateTime = DateTime.Parse("1970-01-01 00:00:00")
 
-                    newBaseTime = newBaseTime.AddMinutes(iDurationInMinutes)
+                    newBaseTime = newBaseTime.AddMinutes(iTimezoneOffsetInMinutes)
 
                     currentDateTime = newBaseTime.AddSeconds(CDbl(sThe20ByteLineSplitArray(0)))
 
@@ -283,6 +290,11 @@ Public Class frmGoogleIntraday
         Catch ex As Exception
             ' A failure for one symbol is logged and the caller moves on to the next symbol.
             Helper.HandleException(sSymbol, ex.Message())
+        Finally
+            ' Closed on every path, so a failure holds neither the file nor the connection.
+            If writer IsNot Nothing Then writer.Close()
+            If reader IsNot Nothing Then reader.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
 
     End Sub

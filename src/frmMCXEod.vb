@@ -20,8 +20,9 @@ Public Class frmMCXEod
         AppendHeader(My.Settings.eColumn6, _strHeader)
         AppendHeader(My.Settings.eColumn7, _strHeader)
         AppendHeader(My.Settings.eColumn8, _strHeader)
-        ' Cuts off the delimiter left after the last field, so with delimiter ";" the text
-        ' "{0};{2};" becomes "{0};{2}".
+        ' Empty when no column is chosen. Otherwise cuts off the delimiter left after the last
+        ' field, so with delimiter ";" the text "{0};{2};" becomes "{0};{2}".
+        If _strHeader.Length = 0 Then Return String.Empty
         Return _strHeader.ToString.Substring(0, _strHeader.Length - 1)
     End Function
 
@@ -184,10 +185,15 @@ Public Class frmMCXEod
         Dim resp As HttpWebResponse = CType(req.GetResponse(), HttpWebResponse)
 
         Dim sr As New IO.StreamReader(resp.GetResponseStream())
-        Dim results As String = sr.ReadToEnd()
-        resp.Close()
-        sr.Close()
-        sr.Dispose()
+        Dim results As String
+        Try
+            results = sr.ReadToEnd()
+        Finally
+            ' A read error leaves no connection held.
+            resp.Close()
+            sr.Close()
+            sr.Dispose()
+        End Try
         Return results
 
     End Function
@@ -246,14 +252,14 @@ Public Class frmMCXEod
     End Function
 
     Private Sub GetQuote(ByVal current As String, ByVal archive As String, ByVal getdate As Date, ByVal typeUrl As String, ByVal dateUrl As String, ByVal data As QuoteData)
+        Dim resp As HttpWebResponse = Nothing
+        Dim strReader As IO.StreamReader = Nothing
         Try
             Dim _Response As String
 
             Dim _contentParams As String
             Dim _writeStream As IO.StreamWriter
             Dim req As HttpWebRequest
-            Dim resp As HttpWebResponse
-            Dim strReader As IO.StreamReader
 
             Dim sType As String
             Dim sSearch As String
@@ -269,7 +275,7 @@ Public Class frmMCXEod
             sOption = "Date_Quote"
             sOpValue = "this_week"
 
-            _contentParams = String.Format("sort_type={0}&search={1}&search_value={2}&change_date={3}&opt={4}&opValue={5}", sType, sSearch, sSearchValue, typeUrl, sDate, dateUrl, sOption, sOpValue)
+            _contentParams = String.Format("sort_type={0}&search={1}&search_value={2}&change_date={3}&opt={4}&opValue={5}", sType, sSearch, sSearchValue, sDate, sOption, sOpValue)
 
 
             req = CType(HttpWebRequest.Create(current), HttpWebRequest)
@@ -278,6 +284,7 @@ Public Class frmMCXEod
             req.Accept = "*/*"
             req.Headers.Add(HttpRequestHeader.AcceptLanguage, "en-US,en;q=0.8")
             req.Headers.Add(HttpRequestHeader.AcceptEncoding, "gzip,deflate,sdch")
+            req.AutomaticDecompression = DecompressionMethods.GZip Or DecompressionMethods.Deflate
             req.Headers.Add(HttpRequestHeader.AcceptCharset, "ISO-8859-1,utf-8;q=0.7,*;q=0.3")
             req.Headers.Add(HttpRequestHeader.KeepAlive, "keep-alive")
             ' The site's own scripts send this POST as an AJAX call, and this header marks it the
@@ -305,15 +312,15 @@ Public Class frmMCXEod
             strReader.Close()
 
 
-            ' The variables are reused: the first response supplies the CSV parameters and the
-            ' export URL for the second request.
+            ' The variables are reused for the CSV parameters and the export URL that the first
+            ' response holds. The second request, for the day's CSV, does not send them.
             typeUrl = GetCsvParams(_Response)
             dateUrl = GetBhavURL(_Response)
 
             sSearch = ""
             sSearchValue = String.Empty
             sDate = getdate.ToString("yyyy_MMMM_dd")
-            _contentParams = String.Format("sort_type={0}&search={1}&search_value={2}&change_date={3}", sSearch, sSearchValue, typeUrl, sDate, dateUrl)
+            _contentParams = String.Format("sort_type={0}&search={1}&search_value={2}&change_date={3}", sType, sSearch, sSearchValue, sDate)
 
             req = CType(HttpWebRequest.Create(current), HttpWebRequest)
             req.Method = "POST"
@@ -322,6 +329,7 @@ Public Class frmMCXEod
             req.Accept = "text/html, application/xhtml+xml, */*"
             req.Headers.Add(HttpRequestHeader.AcceptLanguage, "en-US,en;q=0.8")
             req.Headers.Add(HttpRequestHeader.AcceptEncoding, "gzip,deflate,sdch")
+            req.AutomaticDecompression = DecompressionMethods.GZip Or DecompressionMethods.Deflate
             req.Headers.Add(HttpRequestHeader.AcceptCharset, "ISO-8859-1,utf-8;q=0.7,*;q=0.3")
             req.Headers.Add(HttpRequestHeader.KeepAlive, "keep-alive")
             req.Headers.Add(HttpRequestHeader.CacheControl, "max-age=0")
@@ -396,6 +404,10 @@ Public Class frmMCXEod
             ' A failure only ends the current day. It is reported with the date, and the loop
             ' moves on to the next day.
             Helper.HandleException(getdate.ToShortDateString, ex.Message)
+        Finally
+            ' A row that fails to parse leaves no connection held.
+            If resp IsNot Nothing Then resp.Close()
+            If strReader IsNot Nothing Then strReader.Close()
         End Try
     End Sub
 
@@ -414,6 +426,9 @@ Public Class frmMCXEod
     Private Sub bwMCXEod_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwMCXEod.RunWorkerCompleted
         If e.Cancelled Then
             lblMCXEodLabel.Text = "User Cancelled"
+        ElseIf e.Error IsNot Nothing Then
+            ' A failure outside the per-day download, such as fetching the page, ends the run.
+            lblMCXEodLabel.Text = "Error: " & e.Error.Message
         Else
             lblMCXEodLabel.Text = "Completed"
         End If

@@ -182,11 +182,12 @@ Public Class frmNSEFutures
     End Sub
 
     Private Sub DownloadProcess(ByVal fileCreateStartdate As Date, ByVal fileDataForm As files)
+        Dim response As HttpWebResponse = Nothing
         Try
             ' For 05-Mar-2013 the request is .../DERIVATIVES/2013/MAR/fo05MAR2013bhav.csv.zip.
             ' Days with no archive make GetResponse throw, and the Catch at the end logs them.
             Dim req As HttpWebRequest = DirectCast(HttpWebRequest.Create("http://www.nseindia.com/content/historical/DERIVATIVES/" & fileCreateStartdate.Year.ToString & "/" & fileCreateStartdate.ToString("MMM").ToUpper() & "/fo" & fileCreateStartdate.ToString("ddMMMyyyy").ToUpper() & "bhav.csv.zip"), HttpWebRequest)
-            Dim response As HttpWebResponse = DirectCast(req.GetResponse(), HttpWebResponse)
+            response = DirectCast(req.GetResponse(), HttpWebResponse)
             Dim resStream As Stream = response.GetResponseStream()
             Dim data As Byte() = ReadResponse(resStream)
             response.Close()
@@ -279,6 +280,9 @@ Public Class frmNSEFutures
             ' Any failure for this day is logged with its date and does not stop the loop. A
             ' partly written file may remain.
             Call Helper.HandleException(fileCreateStartdate, ex.Message)
+        Finally
+            ' A failed read of the archive leaves no connection held.
+            If response IsNot Nothing Then response.Close()
         End Try
     End Sub
 

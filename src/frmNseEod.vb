@@ -7,7 +7,8 @@ Public Class frmNseEod
     ''' Builds the row format from the eight column slots in settings. Each slot appends one
     ''' placeholder plus the delimiter, and the Substring cuts only one trailing character, so this
     ''' relies on a single-character delimiter. Example: if the slots hold 0, 3 and 6 and the rest
-    ''' hold values outside 0 to 8, the delimiter "," gives "{0},{2},{5}".
+    ''' hold values outside 0 to 8, the delimiter "," gives "{0},{2},{5}". With no slot in 0 to 8
+    ''' the result is empty.
     ''' </summary>
     Private Function CreateHeaderString() As String
         Dim sb As New System.Text.StringBuilder
@@ -19,6 +20,7 @@ Public Class frmNseEod
         AppendCsvConfig(My.Settings.eColumn6, sb)
         AppendCsvConfig(My.Settings.eColumn7, sb)
         AppendCsvConfig(My.Settings.eColumn8, sb)
+        If sb.Length = 0 Then Return String.Empty
         Return sb.ToString.Substring(0, sb.Length - 1)
     End Function
 
@@ -173,6 +175,9 @@ Public Class frmNseEod
         ' character count, which equals the byte count only while the body is all ASCII.
         Dim sInput As String = "s=" + sStockSymbol.Replace(".", "%26").ToUpper + "&s_date=" + ss.HeaderStartDate.ToString("dd-MM-yyyy") + "&d_date=" + ss.HeaderEndDate.ToString("dd-MM-yyyy") + "&g=d"
         Dim cookieJar As New CookieContainer()
+        Dim resp As HttpWebResponse = Nothing
+        Dim sr As System.IO.StreamReader = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
         ' This POST is made only for the cookies it leaves in cookieJar; its body is never read.
         ' If it fails, the symbol is logged and skipped.
         Try
@@ -182,12 +187,12 @@ Public Class frmNseEod
             req.ContentType = "application/x-www-form-urlencoded"
             req.CookieContainer = cookieJar
 
-            Dim sw As New System.IO.StreamWriter(req.GetRequestStream())
+            sw = New System.IO.StreamWriter(req.GetRequestStream())
             sw.Write(sInput)
             sw.Close()
 
-            Dim resp As HttpWebResponse = req.GetResponse
-            Dim sr As New System.IO.StreamReader(resp.GetResponseStream)
+            resp = req.GetResponse
+            sr = New System.IO.StreamReader(resp.GetResponseStream)
             resp.Close()
             sr.Close()
             sr.Dispose()
@@ -197,12 +202,12 @@ Public Class frmNseEod
         End Try
         Try
             ' This request reuses cookieJar, so it must run after the POST above.
-            Dim req As HttpWebRequest = WebRequest.Create("http://www.nseindia.com/content/nseeod/eod_combineDataFiles.csv?symbol=" + sStockSymbol.Replace(".", "%26").ToUpper + ss.HeaderStartDate.ToString("dd-MM-yyyy") + "," + ss.HeaderEndDate.ToString("dd-MM-yyyy") + "&dataType=EQUITY&series=EQ&format=Source")
+            Dim req As HttpWebRequest = WebRequest.Create("http://www.nseindia.com/content/nseeod/eod_combineDataFiles.csv?symbol=" + sStockSymbol.Replace(".", "%26").ToUpper + "&dateRange=" + ss.HeaderStartDate.ToString("dd-MM-yyyy") + "," + ss.HeaderEndDate.ToString("dd-MM-yyyy") + "&dataType=EQUITY&series=EQ&format=Source")
             req.CookieContainer = cookieJar
-            Dim resp As HttpWebResponse = req.GetResponse
-            Dim sr As New System.IO.StreamReader(resp.GetResponseStream)
+            resp = req.GetResponse
+            sr = New System.IO.StreamReader(resp.GetResponseStream)
             sr.ReadLine() 'Skip first line : header row
-            Dim sw As New System.IO.StreamWriter(ss.OutFolder + sStockSymbol.Replace(".", String.Empty).ToUpper + ss.Extension, True)
+            sw = New System.IO.StreamWriter(ss.OutFolder + sStockSymbol.Replace(".", String.Empty).ToUpper + ss.Extension, True)
             ' The file was deleted in DoWork, so the header string is written once per file.
             If ss.AppendHeader AndAlso Not ss.HeaderString = String.Empty Then
                 sw.WriteLine(ss.HeaderString)
@@ -245,6 +250,11 @@ Public Class frmNseEod
             sr.Dispose()
         Catch ex As Exception
             Helper.HandleException(sStockSymbol, ex.Message)
+        Finally
+            ' Closed on every path, so a failure holds neither the file nor the connection.
+            sw.Close()
+            resp.Close()
+            sr.Close()
         End Try
     End Sub
 
@@ -267,9 +277,10 @@ Public Class frmNseEod
     ''' day.
     ''' </summary>
     Private Sub PopulateFromNseEodBhavCopy(ByVal dt As Date, ByVal ss As SymbolSettings)
+        Dim resp As HttpWebResponse = Nothing
         Try
             Dim req As HttpWebRequest = WebRequest.Create("http://www.nseindia.com/content/historical/EQUITIES/" + dt.Year.ToString + "/" + dt.ToString("MMM").ToUpper + "/cm" + dt.ToString("ddMMMyyyy").ToUpper + "bhav.csv.zip")
-            Dim resp As HttpWebResponse = req.GetResponse
+            resp = req.GetResponse
             Dim sr As IO.Stream = resp.GetResponseStream
             Dim by() As Byte = ReadResponse(sr)
             resp.Close()
@@ -369,6 +380,9 @@ Public Class frmNseEod
             End If
         Catch ex As Exception
             Helper.HandleException(CStr(dt), ex.Message)
+        Finally
+            ' A failed read of the archive leaves no connection held.
+            If resp IsNot Nothing Then resp.Close()
         End Try
     End Sub
 

@@ -253,7 +253,7 @@ Partial Class frmSettingsEOD
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(51, 13)
         Me.Label12.TabIndex = 15
-        Me.Label12.Text = "Column 4"
+        Me.Label12.Text = "Column 8"
         '
         'Label11
         '
@@ -262,7 +262,7 @@ Partial Class frmSettingsEOD
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(51, 13)
         Me.Label11.TabIndex = 14
-        Me.Label11.Text = "Column 3"
+        Me.Label11.Text = "Column 7"
         '
         'Label10
         '
@@ -271,7 +271,7 @@ Partial Class frmSettingsEOD
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(51, 13)
         Me.Label10.TabIndex = 13
-        Me.Label10.Text = "Column 8"
+        Me.Label10.Text = "Column 6"
         '
         'Label9
         '
@@ -280,7 +280,7 @@ Partial Class frmSettingsEOD
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(51, 13)
         Me.Label9.TabIndex = 12
-        Me.Label9.Text = "Column 7"
+        Me.Label9.Text = "Column 5"
         '
         'Label8
         '
@@ -289,7 +289,7 @@ Partial Class frmSettingsEOD
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(51, 13)
         Me.Label8.TabIndex = 11
-        Me.Label8.Text = "Column 6"
+        Me.Label8.Text = "Column 4"
         '
         'Label7
         '
@@ -298,7 +298,7 @@ Partial Class frmSettingsEOD
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(51, 13)
         Me.Label7.TabIndex = 10
-        Me.Label7.Text = "Column 5"
+        Me.Label7.Text = "Column 3"
         '
         'Label6
         '

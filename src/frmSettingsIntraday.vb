@@ -73,7 +73,7 @@ Public Class frmSettingsIntraday
     'Save the settings
     Private Sub btnIntraGeneralSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIntraGeneralSave.Click
 
-        If cbIntraSettFileExt.SelectedIndex = 1 AndAlso cbIntraSettDelimiter.Text <> "COMMA" Then
+        If cbIntraSettFileExt.SelectedIndex = 1 AndAlso cbIntraSettDelimiter.Text = "COMMA" Then
             MsgBox("File extension is set to TXT. Column delimiter cannot be COMMA", vbOKOnly)
             Exit Sub
         End If

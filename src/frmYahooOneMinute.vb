@@ -195,17 +195,20 @@ Public Class frmYahooOneMinute
                                 ByVal IntervalSeconds As Integer, _
                                 ByVal dE As System.ComponentModel.DoWorkEventArgs)
         bwYahooOne.ReportProgress(1, TickerSymbol)
-        ' The writer below opens in append mode, so the old file is deleted first; otherwise each
-        ' run would add onto the previous one.
-        If File.Exists(dProps.YahooPath & TickerSymbol & dProps.FileExtention) Then File.Delete(dProps.YahooPath & TickerSymbol & dProps.FileExtention)
+        Dim _getQuotesResponse As HttpWebResponse = Nothing
+        Dim srdrOne As StreamReader = Nothing
+        Dim sWriter As StreamWriter = Nothing
         Try
+            ' The writer below opens in append mode, so the old file is deleted first; otherwise
+            ' each run would add onto the previous one.
+            If File.Exists(dProps.YahooPath & TickerSymbol & dProps.FileExtention) Then File.Delete(dProps.YahooPath & TickerSymbol & dProps.FileExtention)
             Dim ClosingTime As Date
 
             Dim _getQuotesHttpWebRequest As HttpWebRequest = DirectCast(WebRequest.Create("http://ichart.yahoo.com/table.csv?s=" & TickerSymbol & "&a=" & dProps.TimeFrame.ToString() & "&ignore=.csv"), HttpWebRequest)
 
-            Dim _getQuotesResponse As HttpWebResponse = DirectCast(_getQuotesHttpWebRequest.GetResponse(), HttpWebResponse)
+            _getQuotesResponse = DirectCast(_getQuotesHttpWebRequest.GetResponse(), HttpWebResponse)
 
-            Dim srdrOne As StreamReader = New StreamReader(_getQuotesResponse.GetResponseStream())
+            srdrOne = New StreamReader(_getQuotesResponse.GetResponseStream())
 
             Dim _line As String = Nothing
             Dim _timeZoneOffset As Integer
@@ -241,10 +244,11 @@ Public Class frmYahooOneMinute
                 'count the lines from top...
             Next
             _workToDoToQuote += _timeZoneOffset
-            ' Turns the offset in seconds into a time of day, e.g. 3600 / 86400 = 0.041666 gives
-            ' 01:00:00. Only its hour, minute and second are used below.
-            ClosingTime = Date.FromOADate(_timeZoneOffset / 24 / 60 / 60)
-            Dim sWriter As New StreamWriter(dProps.YahooPath & TickerSymbol & dProps.FileExtention, True)
+            ' Turns the Date line's time in seconds, taken to local time by the offset, into a time
+            ' of day, e.g. 3600 / 86400 = 0.041666 gives 01:00:00. Only its hour, minute and second
+            ' are used below.
+            ClosingTime = Date.FromOADate(_workToDoToQuote / 24 / 60 / 60)
+            sWriter = New StreamWriter(dProps.YahooPath & TickerSymbol & dProps.FileExtention, True)
             If dProps.AppendHeader = True AndAlso dProps.HeaderString <> String.Empty Then
                 sWriter.WriteLine(dProps.HeaderString)
             End If
@@ -293,6 +297,11 @@ Public Class frmYahooOneMinute
         Catch ex As Exception
             ' Logs the failure and moves on to the next ticker.
             Helper.HandleException(TickerSymbol, ex.Message)
+        Finally
+            ' Closed on every path, so a failure holds neither the file nor the connection.
+            If sWriter IsNot Nothing Then sWriter.Close()
+            If srdrOne IsNot Nothing Then srdrOne.Close()
+            If _getQuotesResponse IsNot Nothing Then _getQuotesResponse.Close()
         End Try
     End Sub
     Private Sub bwYahooOne_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwYahooOne.ProgressChanged

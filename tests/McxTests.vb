@@ -1,4 +1,5 @@
 Imports System.Globalization
+Imports System.Net
 
 Public Class McxTests
 
@@ -43,6 +44,61 @@ Public Class McxTests
             ' The day without data (27 March) is logged by its date and passed over.
             Dim missing As String = New Date(2013, 3, 27).ToString("d", New CultureInfo("en-IN"))
             Assert.Contains(logged, Function(l) l.Contains(missing))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WhenTheSiteCannotBeReachedTheRunEndsWithTheError()
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        Using main As frmMain = StartMain()
+            AppSettings.MCXEodPath = NewFolder()
+            main.MCXEODToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim form As frmMCXEod = Child(Of frmMCXEod)(main)
+            form.dtpMCXEodStart.Value = New Date(2013, 3, 26)
+            form.dtpMCXEodEnd.Value = New Date(2013, 3, 26)
+            ' A proxy on a closed port: every connection is refused.
+            WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
+            Try
+                form.btnMCXEodDownload.PerformClick()
+                WaitFor(Function() Not form.bwMCXEod.IsBusy)
+            Finally
+                WebRequest.DefaultWebProxy = proxy
+            End Try
+            Assert.StartsWith("Error: ", form.lblMCXEodLabel.Text)
+            Assert.Empty(Directory.GetFiles(AppSettings.MCXEodPath))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithNoColumnChosenTheEodWindowsAskForOneInsteadOfStarting()
+        Using main As frmMain = StartMain()
+            AppSettings.MCXEodPath = NewFolder()
+            AppSettings.NseEodPath = NewFolder()
+            main.FormatEODDataToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim settings As frmSettingsEOD = Child(Of frmSettingsEOD)(main)
+            settings.tbSettingsEOD.SelectedTab = settings.TabPage2
+            For n As Integer = 1 To 8
+                CType(settings.TabPage2.Controls("cbEodColumn" & n), ComboBox).SelectedIndex = 9
+            Next
+            settings.btnEodColumnSave.PerformClick()
+
+            main.MCXEODToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim mcx As frmMCXEod = Child(Of frmMCXEod)(main)
+            mcx.dtpMCXEodStart.Value = New Date(2013, 3, 26)
+            mcx.dtpMCXEodEnd.Value = New Date(2013, 3, 26)
+            Assert.Equal(1, ClosingMessageBoxes(Sub() mcx.btnMCXEodDownload.PerformClick()))
+            Assert.Equal("Download", mcx.btnMCXEodDownload.Text)
+
+            main.NSEEODToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Dim nse As frmNseEod = Child(Of frmNseEod)(main)
+            nse.dtpNSEStartDate.Value = New Date(2013, 3, 5)
+            nse.dtpNseEndDate.Value = New Date(2013, 3, 5)
+            Assert.Equal(1, ClosingMessageBoxes(Sub() nse.btnDownload.PerformClick()))
+            Assert.Equal("Download", nse.btnDownload.Text)
         End Using
     End Sub
 

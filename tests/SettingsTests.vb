@@ -58,18 +58,24 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub IntradayRefusesItsMismatchedExtensionAndDelimiterWithoutSaving()
+    Public Sub IntradayRefusesATxtFileWithTheCommaDelimiterWithoutSavingAndSavesItWithSpace()
         Using main As frmMain = StartMain()
             Dim form As frmSettingsIntraday = OpenIntraday(main)
             form.xIntraSettAppendHeader.Checked = True
             form.cbIntraSettFileExt.SelectedIndex = 1
-            form.cbIntraSettDelimiter.SelectedIndex = 1
+            form.cbIntraSettDelimiter.SelectedIndex = 0
             Assert.Equal(1, ClosingMessageBoxes(Sub() form.btnIntraGeneralSave.PerformClick()))
 
             AppSettings.Reload()
             Assert.False(AppSettings.iAppendHeader)
             Assert.Equal(",", AppSettings.iDelimiter)
             Assert.Equal(".txt", AppSettings.iFileExtention)
+
+            form.cbIntraSettDelimiter.SelectedIndex = 1
+            Assert.Equal(0, ClosingMessageBoxes(Sub() form.btnIntraGeneralSave.PerformClick()))
+            AppSettings.Reload()
+            Assert.Equal("SPACE", AppSettings.iDelimiter)
+            Assert.Equal(".TXT", AppSettings.iFileExtention)
         End Using
     End Sub
 
@@ -85,6 +91,11 @@ Public Class SettingsTests
             form.cbEodFileExtention.SelectedIndex = 0
             form.btnEodGeneralSave.PerformClick()
             form.tbSettingsEOD.SelectedTab = form.TabPage2
+            ' Each column box has the label of its own number on its left.
+            For n As Integer = 1 To 8
+                Dim box As Control = form.TabPage2.Controls("cbEodColumn" & n)
+                Assert.Equal("Column " & n, form.TabPage2.Controls.OfType(Of Label)().Where(Function(l) l.Right <= box.Left AndAlso Math.Abs(l.Top - box.Top) < 10).OrderBy(Function(l) box.Left - l.Right).First().Text)
+            Next
             form.cbEodColumn2.SelectedIndex = 2
             form.cbEodColumn8.SelectedIndex = 9
             form.btnEodColumnSave.PerformClick()

@@ -4,21 +4,20 @@ Public Class YahooTests
 
     ''' <summary>
     ''' The rows expected for a ticker at 1 or 5 minutes, by the default intraday layout: the
-    ''' stand-in's one-minute bars (exchange-local times), made into bars of that many minutes. The
-    ''' program keeps only bars whose time of day is at least the exchange's offset taken as a time
-    ''' of day (05:00 for -18000).
+    ''' stand-in's one-minute bars (exchange-local times) up to the first without a price, made
+    ''' into bars of that many minutes. The program keeps only bars whose time of day is at least
+    ''' that of the first bar, the one the stand-in names on its Date line.
     ''' </summary>
     Private Shared Function Expected(ByVal ticker As String, ByVal minutes As Integer) As String()
         Dim inv As CultureInfo = CultureInfo.InvariantCulture
-        Dim offset As Integer = CInt(File.ReadAllLines(SiteData("yahoo/tickers.csv")).Select(Function(l) l.Split(","c)).Single(Function(f) f(0) = ticker)(2))
-        Dim earliest As TimeSpan = TimeSpan.FromSeconds(Math.Abs(offset))
-        Return File.ReadAllLines(SiteData("yahoo/bars.csv")).Skip(1).Select(Function(l) l.Split(","c)).
-            Where(Function(f) f(0) = ticker).
+        Dim bars = File.ReadAllLines(SiteData("yahoo/bars.csv")).Skip(1).Select(Function(l) l.Split(","c)).
+            Where(Function(f) f(0) = ticker).TakeWhile(Function(f) Not f.Contains("N/A")).
             GroupBy(Function(f)
                         Dim t As Date = Date.ParseExact(f(1), "yyyy-MM-dd HH:mm", inv)
                         Return t.AddMinutes(-(t.Minute Mod minutes))
-                    End Function).
-            Where(Function(g) g.Key.TimeOfDay >= earliest).
+                    End Function).ToList()
+        Dim earliest As TimeSpan = bars.First().Key.TimeOfDay
+        Return bars.Where(Function(g) g.Key.TimeOfDay >= earliest).
             Select(Function(g) String.Format(New CultureInfo("en-IN"), "{0},{1:yyyyMMdd},{1:HH:mm:ss},{2},{3},{4},{5},{6}", ticker, g.Key,
                                              Decimal.Parse(g.First()(2), inv), g.Max(Function(f) Decimal.Parse(f(3), inv)),
                                              g.Min(Function(f) Decimal.Parse(f(4), inv)), Decimal.Parse(g.Last()(5), inv),
@@ -69,6 +68,23 @@ Public Class YahooTests
                          Assert.Equal({Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")}, Directory.GetFiles(AppSettings.YahooFivePath))
                          Assert.Equal({AppSettings.iHeaderString}.Concat(Expected("MSFT", 5)), File.ReadAllLines(Path.Combine(AppSettings.YahooFivePath, "MSFT.txt")))
                          Assert.Matches("^\S+ \S+\tNOSUCH\t.*404.*$", logged.Single())
+                     End Using
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ARowWithoutAPriceIsLoggedAndTheTickersFileKeepsTheRowsBeforeItAndIsReleased()
+        WithFile("YahooOneMinuteTickers.txt", "ORCL" & vbLf & "MSFT" & vbLf,
+                 Sub()
+                     Using main As frmMain = StartMain()
+                         AppSettings.YahooOnePath = NewFolder()
+                         Dim logged As String() = LoggedDuring(Sub() Download(OpenYahoo(main), Child(Of frmYahooOneMinute)(main).rbYahooOneMin))
+                         Dim orcl As String = Path.Combine(AppSettings.YahooOnePath, "ORCL.txt")
+                         Assert.Equal(Expected("ORCL", 1), File.ReadAllLines(orcl))
+                         Using File.Open(orcl, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                         End Using
+                         Assert.Equal(Expected("MSFT", 1), File.ReadAllLines(Path.Combine(AppSettings.YahooOnePath, "MSFT.txt")))
+                         Assert.Matches("^\S+ \S+\tORCL\t", logged.Single())
                      End Using
                  End Sub)
     End Sub

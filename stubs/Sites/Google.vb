@@ -35,9 +35,10 @@ Public Module Google
         sb.Append("MARKET_CLOSE_MINUTE=930" & vbLf)
         sb.Append("COLUMNS=DATE,LOW,OPEN,HIGH,CLOSE,VOLUME" & vbLf)
         sb.Append("DATA_SESSIONS=[[""MARKET_SESSION"",555,930]]" & vbLf)
+        ' The exchange's offset from UTC in minutes, then the bar interval in seconds asked for.
+        sb.Append("TIMEZONE_OFFSET=" & offset & vbLf)
         sb.Append("DATA=" & vbLf)
-        ' The program adds this number as minutes to the Unix epoch, so it gets the local offset.
-        sb.Append("INTERVAL=" & offset & vbLf)
+        sb.Append("INTERVAL=" & If(req.Query.GetValueOrDefault("i"), "60") & vbLf)
         For Each onDate In wanted
             Dim dayBars = bars.Where(Function(b) b(2) = onDate).
                 Select(Function(b) (Time:=Date.ParseExact(b(2) & " " & b(3), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture), F:=b)).

@@ -8,11 +8,11 @@ Public Module Mcx
 
     ' GET: the market-watch page with a session cookie, a list of the days there are data for and
     '   the scripts that post a new commodity type or date (cut out by GetTypeURL and GetDateURL).
-    ' POST with opt= (the day, yyyy_MMMM_dd): the page of that day, with the export script that
-    '   GetBhavURL and GetCsvParams cut from.
+    ' POST with opt=Date_Quote and the day (yyyy_MMMM_dd) in change_date: the page of that day, with
+    '   the export script that GetBhavURL and GetCsvParams cut from; 404 for another opt or no day.
     ' POST without opt=: refused without the session cookie; else the CSV of the day in change_date
-    '   (header line, then every contract of that day from data/mcx/bhavcopy.csv); 404 for a day
-    '   without data.
+    '   (header line, then every contract of that day from data/mcx/bhavcopy.csv); 404 without a
+    '   sort_type or for a day without data.
     <Site("www.mcxccl.com", "/live/market_watch_lhs.php")>
     Public Function MarketWatch(req As SiteRequest) As SiteReply
         Dim lines = IO.File.ReadAllLines(SiteData.File("mcx/bhavcopy.csv"))
@@ -32,7 +32,8 @@ Public Module Mcx
 
         If form.ContainsKey("opt") Then
             Dim d As Date
-            If Not Date.TryParseExact(form("opt"), "yyyy_MMMM_dd", Inv, DateTimeStyles.None, d) Then Return SiteReply.NotFound()
+            If form("opt") <> "Date_Quote" OrElse Not form.ContainsKey("change_date") OrElse
+               Not Date.TryParseExact(form("change_date"), "yyyy_MMMM_dd", Inv, DateTimeStyles.None, d) Then Return SiteReply.NotFound()
             Dim page = SiteReply.Text("<html><body><div id=""mw"">Market watch of " & d.ToString("dd-MMM-yyyy", Inv) & "</div><script>var mw = {" & vbLf &
                 "exportToExcel: function(x){$.get(""export_csv.php?date=" & DayText(d) & "&type=""+x,function(data){window.open('export_csv.php?file='+data+'','_blank');});}," & vbLf &
                 "caption: function(m){$('#caption').html('MCX'+' '+m);}" & vbLf &
@@ -43,7 +44,7 @@ Public Module Mcx
 
         If req.Cookie("PHPSESSID") <> Session Then Return SiteReply.Refused()
         Dim wanted As Date
-        If Not form.ContainsKey("change_date") OrElse Not Date.TryParseExact(form("change_date"), "yyyy_MMMM_dd", Inv, DateTimeStyles.None, wanted) Then Return SiteReply.NotFound()
+        If form.GetValueOrDefault("sort_type", "") = "" OrElse Not form.ContainsKey("change_date") OrElse Not Date.TryParseExact(form("change_date"), "yyyy_MMMM_dd", Inv, DateTimeStyles.None, wanted) Then Return SiteReply.NotFound()
         Dim rows = lines.Skip(1).Where(Function(l) Parse(l.Split(","c)(0)) = wanted).ToList()
         If rows.Count = 0 Then Return SiteReply.NotFound()
         Dim csv = SiteReply.Text(lines(0) & vbCrLf & String.Join(vbCrLf, rows) & vbCrLf)

@@ -36,22 +36,21 @@ Public Module NseEquities
         Return reply
     End Function
 
-    ' GET /content/nseeod/eod_combineDataFiles.csv?symbol=<SYMBOL><dd-MM-yyyy>,<dd-MM-yyyy>&...:
+    ' GET /content/nseeod/eod_combineDataFiles.csv?symbol=<SYMBOL>&dateRange=<dd-MM-yyyy>,<dd-MM-yyyy>&...:
     ' the EQ rows of that symbol between the dates, as Date,Open,High,Low,Close,Last,Quantity
     ' (the quantity in hundreds). Refused without the session cookie.
     <Site("www.nseindia.com", "/content/nseeod/eod_combineDataFiles.csv")>
     Public Function History(req As SiteRequest) As SiteReply
         If String.IsNullOrEmpty(req.Cookie(SessionCookie)) Then Return SiteReply.Refused()
-        Dim q As String = Nothing
-        If Not req.Query.TryGetValue("symbol", q) Then Return SiteReply.NotFound()
-        Dim parts = q.Split(","c)
+        Dim symbol As String = Nothing, range As String = Nothing
+        If Not req.Query.TryGetValue("symbol", symbol) OrElse Not req.Query.TryGetValue("dateRange", range) Then Return SiteReply.NotFound()
+        Dim parts = range.Split(","c)
         Dim first As Date, last As Date
-        If parts.Length <> 2 OrElse parts(0).Length <= 10 OrElse
-           Not Date.TryParseExact(parts(0).Substring(parts(0).Length - 10), "dd-MM-yyyy", Inv, DateTimeStyles.None, first) OrElse
+        If parts.Length <> 2 OrElse
+           Not Date.TryParseExact(parts(0), "dd-MM-yyyy", Inv, DateTimeStyles.None, first) OrElse
            Not Date.TryParseExact(parts(1), "dd-MM-yyyy", Inv, DateTimeStyles.None, last) Then
             Return SiteReply.NotFound()
         End If
-        Dim symbol = parts(0).Substring(0, parts(0).Length - 10)
         Dim known = False
         Dim sb As New StringBuilder("Date,Open Price,High Price,Low Price,Close Price,Last Price,Total Traded Quantity" & vbLf)
         For Each f In Directory.GetFiles(SiteData.File("nse-equities"), "*.csv").OrderBy(Function(x) x)

@@ -113,6 +113,16 @@ Module Program
                         (parts(2) = "HTTP/1.0" AndAlso Not conn.Contains("keep-alive", StringComparison.OrdinalIgnoreCase))
 
                     Dim reply = Answer(req)
+                    ' As a web server does, compresses the reply for a request that accepts gzip.
+                    If Header(req, "Accept-Encoding").Contains("gzip", StringComparison.OrdinalIgnoreCase) Then
+                        Using packed As New MemoryStream()
+                            Using gz As New Compression.GZipStream(packed, Compression.CompressionLevel.Optimal, True)
+                                gz.Write(reply.Body, 0, reply.Body.Length)
+                            End Using
+                            reply.Body = packed.ToArray()
+                        End Using
+                        reply.Headers.Add(New KeyValuePair(Of String, String)("Content-Encoding", "gzip"))
+                    End If
                     Dim head As New StringBuilder()
                     head.Append($"HTTP/1.1 {reply.Status} {Reason(reply.Status)}{vbCrLf}")
                     head.Append($"Content-Type: {reply.ContentType}{vbCrLf}")

@@ -25,8 +25,7 @@ Public Module Yahoo
             Select(Function(l) l.Split(","c)).
             Where(Function(f) f(0).Equals(ticker, StringComparison.OrdinalIgnoreCase)).
             Select(Function(f) (Unix:=CLng((Date.ParseExact(f(1), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture) - New Date(1970, 1, 1)).TotalSeconds) - offset,
-                                Open:=Decimal.Parse(f(2), CultureInfo.InvariantCulture), High:=Decimal.Parse(f(3), CultureInfo.InvariantCulture),
-                                Low:=Decimal.Parse(f(4), CultureInfo.InvariantCulture), Close:=Decimal.Parse(f(5), CultureInfo.InvariantCulture),
+                                Open:=Price(f(2)), High:=Price(f(3)), Low:=Price(f(4)), Close:=Price(f(5)),
                                 Volume:=Long.Parse(f(6), CultureInfo.InvariantCulture))).
             OrderBy(Function(b) b.Unix).
             GroupBy(Function(b) b.Unix - b.Unix Mod seconds).
@@ -47,10 +46,19 @@ Public Module Yahoo
             lines.Add("#")
         End While
         For Each b In bars
-            lines.Add(String.Join(",", b.Unix, b.Open.ToString(CultureInfo.InvariantCulture), b.High.ToString(CultureInfo.InvariantCulture),
-                                  b.Low.ToString(CultureInfo.InvariantCulture), b.Close.ToString(CultureInfo.InvariantCulture), b.Volume))
+            lines.Add(String.Join(",", b.Unix, Text(b.Open), Text(b.High), Text(b.Low), Text(b.Close), b.Volume))
         Next
         Return SiteReply.Text(String.Join(vbLf, lines) & vbLf)
+    End Function
+
+    ' A price of the data; "N/A" (a minute without that price) is Nothing, and is written back so.
+    Private Function Price(s As String) As Decimal?
+        If s = "N/A" Then Return Nothing
+        Return Decimal.Parse(s, CultureInfo.InvariantCulture)
+    End Function
+
+    Private Function Text(p As Decimal?) As String
+        Return If(p.HasValue, p.Value.ToString(CultureInfo.InvariantCulture), "N/A")
     End Function
 
 End Module
