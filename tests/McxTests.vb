@@ -3,6 +3,16 @@ Imports System.Net
 
 Public Class McxTests
 
+    ''' <summary>Opens Download > EOD Data > MCX EOD and picks the dates.</summary>
+    Private Shared Function OpenMcx(ByVal main As frmMain, ByVal first As Date, ByVal last As Date) As frmMCXEod
+        main.MCXEODToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim form As frmMCXEod = Child(Of frmMCXEod)(main)
+        form.dtpMCXEodStart.Value = first
+        form.dtpMCXEodEnd.Value = last
+        Return form
+    End Function
+
     <Fact>
     Public Sub ARangeOfDaysWritesTheNearestContractOfEachSymbolPerDayWithData()
         Dim inv As CultureInfo = CultureInfo.InvariantCulture
@@ -10,11 +20,7 @@ Public Class McxTests
         Dim last As New Date(2013, 3, 28)
         Using main As frmMain = StartMain()
             AppSettings.MCXEodPath = NewFolder()
-            main.MCXEODToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim form As frmMCXEod = Child(Of frmMCXEod)(main)
-            form.dtpMCXEodStart.Value = first
-            form.dtpMCXEodEnd.Value = last
+            Dim form As frmMCXEod = OpenMcx(main, first, last)
             Dim logged As String() = LoggedDuring(Sub()
                                                       form.btnMCXEodDownload.PerformClick()
                                                       WaitFor(Function() Not form.bwMCXEod.IsBusy)
@@ -52,11 +58,7 @@ Public Class McxTests
         Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
         Using main As frmMain = StartMain()
             AppSettings.MCXEodPath = NewFolder()
-            main.MCXEODToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim form As frmMCXEod = Child(Of frmMCXEod)(main)
-            form.dtpMCXEodStart.Value = New Date(2013, 3, 26)
-            form.dtpMCXEodEnd.Value = New Date(2013, 3, 26)
+            Dim form As frmMCXEod = OpenMcx(main, New Date(2013, 3, 26), New Date(2013, 3, 26))
             ' A proxy on a closed port: every connection is refused.
             WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
             Try
@@ -75,20 +77,14 @@ Public Class McxTests
         Using main As frmMain = StartMain()
             AppSettings.MCXEodPath = NewFolder()
             AppSettings.NseEodPath = NewFolder()
-            main.FormatEODDataToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim settings As frmSettingsEOD = Child(Of frmSettingsEOD)(main)
+            Dim settings As frmSettingsEOD = SettingsTests.OpenEod(main)
             settings.tbSettingsEOD.SelectedTab = settings.TabPage2
             For n As Integer = 1 To 8
                 CType(settings.TabPage2.Controls("cbEodColumn" & n), ComboBox).SelectedIndex = 9
             Next
             settings.btnEodColumnSave.PerformClick()
 
-            main.MCXEODToolStripMenuItem.PerformClick()
-            Application.DoEvents()
-            Dim mcx As frmMCXEod = Child(Of frmMCXEod)(main)
-            mcx.dtpMCXEodStart.Value = New Date(2013, 3, 26)
-            mcx.dtpMCXEodEnd.Value = New Date(2013, 3, 26)
+            Dim mcx As frmMCXEod = OpenMcx(main, New Date(2013, 3, 26), New Date(2013, 3, 26))
             Assert.Equal(1, ClosingMessageBoxes(Sub() mcx.btnMCXEodDownload.PerformClick()))
             Assert.Equal("Download", mcx.btnMCXEodDownload.Text)
 

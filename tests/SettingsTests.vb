@@ -6,7 +6,7 @@ Public Class SettingsTests
         Return Child(Of frmSettingsIntraday)(main)
     End Function
 
-    Private Shared Function OpenEod(ByVal main As frmMain) As frmSettingsEOD
+    Friend Shared Function OpenEod(ByVal main As frmMain) As frmSettingsEOD
         main.FormatEODDataToolStripMenuItem.PerformClick()
         Application.DoEvents()
         Return Child(Of frmSettingsEOD)(main)
