@@ -8,6 +8,6 @@ Public Class GoogleFinanceData
     Public Property FilterData As Boolean
     Public Property FilterDataTime As Date
     Public Property ColumnFormatString As String
-    Public Property iHeaderString As String
+    Public Property HeaderString As String
     Public Property Days As Integer
 End Class

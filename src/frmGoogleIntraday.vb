@@ -34,9 +34,9 @@ Public Class frmGoogleIntraday
     End Function
 
     ''' <summary>
-    ''' Each code maps to a String.Format argument index in DESC: 0 symbol, 1 bar DateTime, 2 close,
-    ''' 3 open, 4 high, 5 low, 6 volume. Codes 1 and 2 both use {1}, with the date and time format
-    ''' respectively. Any other code adds nothing.
+    ''' Each code maps to a String.Format argument index in DownloadSymbol: 0 symbol, 1 bar
+    ''' DateTime, 2 close, 3 open, 4 high, 5 low, 6 volume. Codes 1 and 2 both use {1}, with the
+    ''' date and time format respectively. Any other code adds nothing.
     ''' </summary>
     Private Sub AppendColumnName(ByVal iColumn As Integer, ByVal sb As StringBuilder)
         If iColumn = 0 Then
@@ -74,7 +74,7 @@ Public Class frmGoogleIntraday
             GoogleFinance.FilterData = My.Settings.iFilterData
             GoogleFinance.FilterDataTime = My.Settings.iFilterDataTime
             GoogleFinance.ColumnFormatString = CreateColumnFormatString()
-            GoogleFinance.iHeaderString = My.Settings.iHeaderString
+            GoogleFinance.HeaderString = My.Settings.iHeaderString
             ' Item index 0 is "1 Day", so the index plus one gives the day count.
             GoogleFinance.Days = cbGoogleIntraDays.SelectedIndex + 1
 
@@ -129,12 +129,12 @@ Public Class frmGoogleIntraday
                 Exit While
             Else
                 Dim line As String = vReader.ReadLine()
-                Dim sThe20ByteLineSplitArray As String() = line.Split(","c)
+                Dim fields As String() = line.Split(","c)
 
                 ' Lines need at least "SYMBOL,EXCHANGE", and shorter lines are skipped.
-                If sThe20ByteLineSplitArray.Length > 1 Then
-                    bwGoogleIntraday.ReportProgress(1, sThe20ByteLineSplitArray(0).Trim().ToUpper())
-                    DESC(sThe20ByteLineSplitArray(0).Trim().ToUpper(), sThe20ByteLineSplitArray(1).Trim().ToUpper(), e)
+                If fields.Length > 1 Then
+                    bwGoogleIntraday.ReportProgress(1, fields(0).Trim().ToUpper())
+                    DownloadSymbol(fields(0).Trim().ToUpper(), fields(1).Trim().ToUpper(), e)
                 End If
             End If
         End While
@@ -145,7 +145,7 @@ Public Class frmGoogleIntraday
     ''' The settings come from the GoogleFinanceData passed at start, so option changes made during
     ''' a run do not apply to it.
     ''' </summary>
-    Private Sub DESC(ByVal sSymbol As String, ByVal sExchange As String, ByVal bwGoogleIntraday As System.ComponentModel.DoWorkEventArgs)
+    Private Sub DownloadSymbol(ByVal sSymbol As String, ByVal sExchange As String, ByVal e As System.ComponentModel.DoWorkEventArgs)
         Dim currentDateTime As DateTime
 
         Dim response As HttpWebResponse = Nothing
@@ -154,13 +154,13 @@ Public Class frmGoogleIntraday
         Try
             ' The old file is removed before the request, so a failed download leaves no stale file
             ' for this symbol.
-            If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
-                File.Delete(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+            If File.Exists(DirectCast(e.Argument, GoogleFinanceData).OutputDirectory & (sSymbol.Replace(".", "_") & DirectCast(e.Argument, GoogleFinanceData).FileExtention)) Then
+                File.Delete(DirectCast(e.Argument, GoogleFinanceData).OutputDirectory & (sSymbol.Replace(".", "_") & DirectCast(e.Argument, GoogleFinanceData).FileExtention))
             End If
 
             ' i=60 asks for 60-second bars, and p asks for that many days.
             Dim request As HttpWebRequest = CType(WebRequest.Create("http://www.google.com/finance/getprices?q=" & sSymbol & "&x=" & sExchange & "&i=60&p=" & _
-                DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).Days().ToString & "d&f=d,h,c,o,l,v"), HttpWebRequest)
+                DirectCast(e.Argument, GoogleFinanceData).Days.ToString & "d&f=d,h,c,o,l,v"), HttpWebRequest)
             response = CType(request.GetResponse, HttpWebResponse)
             reader = New StreamReader(response.GetResponseStream)
 
@@ -184,73 +184,72 @@ Public Class frmGoogleIntraday
 
             iDurationInMinutes = CType(reader.ReadLine.Trim.Replace("INTERVAL=", String.Empty), Int32)
 
-            writer = New StreamWriter(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+            writer = New StreamWriter(DirectCast(e.Argument, GoogleFinanceData).OutputDirectory & (sSymbol.Replace(".", "_") & DirectCast(e.Argument, GoogleFinanceData).FileExtention))
 
-            If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).AppendHeader AndAlso Not DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).iHeaderString() = String.Empty Then
-                writer.WriteLine(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).iHeaderString)
+            If DirectCast(e.Argument, GoogleFinanceData).AppendHeader AndAlso Not DirectCast(e.Argument, GoogleFinanceData).HeaderString = String.Empty Then
+                writer.WriteLine(DirectCast(e.Argument, GoogleFinanceData).HeaderString)
             End If
 
             While Not reader.EndOfStream
 
-                Dim sThe20ByteLineSplitArray As String() = reader.ReadLine().Split(","c)
+                Dim fields As String() = reader.ReadLine().Split(","c)
 
                 ' A row whose first field starts with "a" holds an absolute Unix time in seconds,
                 ' taken to the exchange's local time by the time zone offset. Every other row
                 ' holds a count added as minutes to the last "a" row's time, which is why
                 ' currentDateTime is declared outside the loop.
-                If sThe20ByteLineSplitArray(0).StartsWith("a") Then
+                If fields(0).StartsWith("a") Then
 
 
-                    sThe20ByteLineSplitArray(0) = sThe20ByteLineSplitArray(0).Replace("a", String.Empty)
+                    fields(0) = fields(0).Replace("a", String.Empty)
 
                     Dim newBaseTime As DateTime = DateTime.Parse("1970-01-01 00:00:00")
 
                     newBaseTime = newBaseTime.AddMinutes(iTimezoneOffsetInMinutes)
 
-                    currentDateTime = newBaseTime.AddSeconds(CDbl(sThe20ByteLineSplitArray(0)))
+                    currentDateTime = newBaseTime.AddSeconds(CDbl(fields(0)))
 
                     Dim objBar As New OHLC()
 
                     objBar.DateTime = currentDateTime
 
-                    objBar.ClosePrice = CDec(sThe20ByteLineSplitArray(4).Trim())
-                    objBar.OpenPrice = CDec(sThe20ByteLineSplitArray(2).Trim())
-                    objBar.HighPrice = CDec(sThe20ByteLineSplitArray(3).Trim())
-                    objBar.LowPrice = CDec(sThe20ByteLineSplitArray(1).Trim())
-                    objBar.Volume = CInt(sThe20ByteLineSplitArray(5).Trim())
+                    objBar.ClosePrice = CDec(fields(4).Trim())
+                    objBar.OpenPrice = CDec(fields(2).Trim())
+                    objBar.HighPrice = CDec(fields(3).Trim())
+                    objBar.LowPrice = CDec(fields(1).Trim())
+                    objBar.Volume = CInt(fields(5).Trim())
 
                     ' A bar dated after the start of next week makes the output file get deleted,
                     ' a message get shown and the whole run get cancelled.
                     If objBar.DateTime.CompareTo(Helper.GetNextWeeksFirstDayDate()) = 1 Then
                         writer.Close()
                         writer.Dispose()
-                        If File.Exists(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention())) Then
-                            File.Delete(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).OutputDirectory() & (sSymbol.Replace(".", "_") & DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FileExtention()))
+                        If File.Exists(DirectCast(e.Argument, GoogleFinanceData).OutputDirectory & (sSymbol.Replace(".", "_") & DirectCast(e.Argument, GoogleFinanceData).FileExtention)) Then
+                            File.Delete(DirectCast(e.Argument, GoogleFinanceData).OutputDirectory & (sSymbol.Replace(".", "_") & DirectCast(e.Argument, GoogleFinanceData).FileExtention))
                         End If
                         response.Close()
                         reader.Close()
                         reader.Dispose()
                         MsgBox("Please make sure to use data from next weeks first date.  It seams your SYSTEM DATE is incorrect.")
-                        ' Me is needed because the parameter named bwGoogleIntraday shadows the
-                        ' worker field. DoWork sees CancellationPending before the next symbol and
-                        ' ends as cancelled.
-                        Me.bwGoogleIntraday.CancelAsync() : Exit Sub
+                        ' DoWork sees CancellationPending before the next symbol and ends as
+                        ' cancelled.
+                        bwGoogleIntraday.CancelAsync() : Exit Sub
                     End If
 
-                    If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterData Then
+                    If DirectCast(e.Argument, GoogleFinanceData).FilterData Then
 
                         ' Times are compared as HHMMSS integers, so 15:30:00 becomes 153000. Only
                         ' bars strictly earlier than the filter time are written, and a bar
                         ' exactly at the filter time is dropped.
-                        Dim filterToTime As Int32 = ((DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Hour * 10000) + (DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Minute * 100) + DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Second())
-                        Dim currentTime As Int32 = ((objBar.DateTime.Hour * 10000) + (objBar.DateTime.Minute * 100) + objBar.DateTime.Second())
+                        Dim filterToTime As Int32 = ((DirectCast(e.Argument, GoogleFinanceData).FilterDataTime.Hour * 10000) + (DirectCast(e.Argument, GoogleFinanceData).FilterDataTime.Minute * 100) + DirectCast(e.Argument, GoogleFinanceData).FilterDataTime.Second)
+                        Dim currentTime As Int32 = ((objBar.DateTime.Hour * 10000) + (objBar.DateTime.Minute * 100) + objBar.DateTime.Second)
 
                         If (filterToTime > currentTime) Then
-                            writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                            writer.WriteLine(String.Format(DirectCast(e.Argument, GoogleFinanceData).ColumnFormatString, sSymbol, objBar.DateTime, objBar.ClosePrice, objBar.OpenPrice, objBar.HighPrice, objBar.LowPrice, objBar.Volume))
                         End If
 
                     Else
-                        writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                        writer.WriteLine(String.Format(DirectCast(e.Argument, GoogleFinanceData).ColumnFormatString, sSymbol, objBar.DateTime, objBar.ClosePrice, objBar.OpenPrice, objBar.HighPrice, objBar.LowPrice, objBar.Volume))
                     End If
                 Else
 
@@ -259,23 +258,23 @@ Public Class frmGoogleIntraday
 
                     Dim objBar As New OHLC()
 
-                    objBar.DateTime = currentDateTime.AddMinutes(CDbl(sThe20ByteLineSplitArray(0).Trim()))
+                    objBar.DateTime = currentDateTime.AddMinutes(CDbl(fields(0).Trim()))
 
-                    objBar.ClosePrice = CDec(sThe20ByteLineSplitArray(4).Trim())
-                    objBar.OpenPrice = CDec(sThe20ByteLineSplitArray(2).Trim())
-                    objBar.HighPrice = CDec(sThe20ByteLineSplitArray(3).Trim())
-                    objBar.LowPrice = CDec(sThe20ByteLineSplitArray(1).Trim())
-                    objBar.Volume = CInt(sThe20ByteLineSplitArray(5).Trim())
+                    objBar.ClosePrice = CDec(fields(4).Trim())
+                    objBar.OpenPrice = CDec(fields(2).Trim())
+                    objBar.HighPrice = CDec(fields(3).Trim())
+                    objBar.LowPrice = CDec(fields(1).Trim())
+                    objBar.Volume = CInt(fields(5).Trim())
 
-                    If DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterData Then
-                        Dim filterToTime As Int32 = ((DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Hour * 10000) + (DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Minute * 100) + DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).FilterDataTime.Second())
-                        Dim currentTime As Int32 = ((objBar.DateTime.Hour * 10000) + (objBar.DateTime.Minute * 100) + objBar.DateTime.Second())
+                    If DirectCast(e.Argument, GoogleFinanceData).FilterData Then
+                        Dim filterToTime As Int32 = ((DirectCast(e.Argument, GoogleFinanceData).FilterDataTime.Hour * 10000) + (DirectCast(e.Argument, GoogleFinanceData).FilterDataTime.Minute * 100) + DirectCast(e.Argument, GoogleFinanceData).FilterDataTime.Second)
+                        Dim currentTime As Int32 = ((objBar.DateTime.Hour * 10000) + (objBar.DateTime.Minute * 100) + objBar.DateTime.Second)
 
                         If (filterToTime > currentTime) Then
-                            writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                            writer.WriteLine(String.Format(DirectCast(e.Argument, GoogleFinanceData).ColumnFormatString, sSymbol, objBar.DateTime, objBar.ClosePrice, objBar.OpenPrice, objBar.HighPrice, objBar.LowPrice, objBar.Volume))
                         End If
                     Else
-                        writer.WriteLine(String.Format(DirectCast(bwGoogleIntraday.Argument, GoogleFinanceData).ColumnFormatString(), sSymbol, objBar.DateTime, objBar.ClosePrice(), objBar.OpenPrice(), objBar.HighPrice(), objBar.LowPrice(), objBar.Volume()))
+                        writer.WriteLine(String.Format(DirectCast(e.Argument, GoogleFinanceData).ColumnFormatString, sSymbol, objBar.DateTime, objBar.ClosePrice, objBar.OpenPrice, objBar.HighPrice, objBar.LowPrice, objBar.Volume))
                     End If
                 End If
 
@@ -289,7 +288,7 @@ Public Class frmGoogleIntraday
 
         Catch ex As Exception
             ' A failure for one symbol is logged and the caller moves on to the next symbol.
-            Helper.HandleException(sSymbol, ex.Message())
+            Helper.HandleException(sSymbol, ex.Message)
         Finally
             ' Closed on every path, so a failure holds neither the file nor the connection.
             If writer IsNot Nothing Then writer.Close()
