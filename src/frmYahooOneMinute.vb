@@ -192,7 +192,7 @@ Public Class frmYahooOneMinute
     ''' </summary>
     Private Sub GetCsvOneMinute(ByVal TickerSymbol As String, _
                                 ByVal dProps As clsYahooOneMinuteProperties, _
-                                ByVal IntervalSeconds As Integer, _
+                                ByVal HeaderLineCount As Integer, _
                                 ByVal dE As System.ComponentModel.DoWorkEventArgs)
         bwYahooOne.ReportProgress(1, TickerSymbol)
         Dim _getQuotesResponse As HttpWebResponse = Nothing
@@ -202,7 +202,7 @@ Public Class frmYahooOneMinute
             ' The writer below opens in append mode, so the old file is deleted first; otherwise
             ' each run would add onto the previous one.
             If File.Exists(dProps.YahooPath & TickerSymbol & dProps.FileExtention) Then File.Delete(dProps.YahooPath & TickerSymbol & dProps.FileExtention)
-            Dim ClosingTime As Date
+            Dim FirstBarTime As Date
 
             Dim _getQuotesHttpWebRequest As HttpWebRequest = DirectCast(WebRequest.Create("http://ichart.yahoo.com/table.csv?s=" & TickerSymbol & "&a=" & dProps.TimeFrame.ToString() & "&ignore=.csv"), HttpWebRequest)
 
@@ -212,12 +212,11 @@ Public Class frmYahooOneMinute
 
             Dim _line As String = Nothing
             Dim _timeZoneOffset As Integer
-            Dim _workToDoToQuote As Integer
+            Dim _firstBarSeconds As Integer
 
-            ' IntervalSeconds is a line count here, not seconds. The loop runs 0 To
-            ' IntervalSeconds, so it reads IntervalSeconds + 1 header lines: 14 for the 1-minute
-            ' call (13) and 19 for the 5-minute call (18).
-            For count As Integer = 0 To IntervalSeconds
+            ' The loop runs 0 To HeaderLineCount, so it reads HeaderLineCount + 1 header lines: 14
+            ' for the 1-minute call (13) and 19 for the 5-minute call (18).
+            For count As Integer = 0 To HeaderLineCount
 
                 _line = srdrOne.ReadLine()
                 ' Takes the first integer (sign allowed) on the x-gmtoffset line as the offset in
@@ -236,18 +235,18 @@ Public Class frmYahooOneMinute
                     Dim m As Match = r.Match(_line)
 
                     If IsNumeric(m.Value) Then
-                        _workToDoToQuote = CType(m.Value, Integer)
+                        _firstBarSeconds = CType(m.Value, Integer)
                     Else
-                        _workToDoToQuote = 0
+                        _firstBarSeconds = 0
                     End If
                 End If
                 'count the lines from top...
             Next
-            _workToDoToQuote += _timeZoneOffset
+            _firstBarSeconds += _timeZoneOffset
             ' Turns the Date line's time in seconds, taken to local time by the offset, into a time
             ' of day, e.g. 3600 / 86400 = 0.041666 gives 01:00:00. Only its hour, minute and second
             ' are used below.
-            ClosingTime = Date.FromOADate(_workToDoToQuote / 24 / 60 / 60)
+            FirstBarTime = Date.FromOADate(_firstBarSeconds / 24 / 60 / 60)
             sWriter = New StreamWriter(dProps.YahooPath & TickerSymbol & dProps.FileExtention, True)
             If dProps.AppendHeader = True AndAlso dProps.HeaderString <> String.Empty Then
                 sWriter.WriteLine(dProps.HeaderString)
@@ -281,8 +280,8 @@ Public Class frmYahooOneMinute
                     ' Time of day packed as HHMMSS, e.g. 09:35:00 becomes 93500, so that two times
                     ' compare as plain integers.
                     Dim _currentTime As Integer = (ocq.TimeStamp.Hour * 10000) + (ocq.TimeStamp.Minute * 100) + ocq.TimeStamp.Second
-                    Dim _workToDoTime As Integer = (ClosingTime.Hour * 10000) + (ClosingTime.Minute * 100) + ClosingTime.Second
-                    If _currentTime >= _workToDoTime Then
+                    Dim _firstBarTimeOfDay As Integer = (FirstBarTime.Hour * 10000) + (FirstBarTime.Minute * 100) + FirstBarTime.Second
+                    If _currentTime >= _firstBarTimeOfDay Then
                         ' Format arguments are indexed 0 ticker, 1 timestamp, 2 open, 3 high, 4
                         ' low, 5 close, 6 volume.
                         sWriter.WriteLine(String.Format(dProps.ColumnHeader, TickerSymbol, ocq.TimeStamp, ocq.dOpen, ocq.dHigh, ocq.dLow, ocq.dClose, ocq.lVolume))
