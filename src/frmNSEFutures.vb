@@ -12,13 +12,13 @@ Public Class frmNSEFutures
 #Region "Common Functions"
 
     'this is a common funtion used to extract the bhav file from the zip data
-    Private Function ExtractFileStream(ByVal streamData() As Byte, ByVal DwnloadDate As Date) As String()
+    Private Function ExtractFileStream(ByVal streamData() As Byte, ByVal downloadDate As Date) As String()
         Using zip As ZipFile = ZipFile.Read(New MemoryStream(streamData))
             Dim e As ZipEntry = Nothing
             ' The entry name is built the same way as the archive name. For 05-Mar-2013 it is
             ' "fo05MAR2013bhav.csv", with ToUpper turning "Mar" into "MAR". If no entry has this
             ' name, the Extract call fails and the caller's Catch logs the day.
-            e = zip("fo" & DwnloadDate.ToString("ddMMMyyyy").ToUpper & "bhav.csv")
+            e = zip("fo" & downloadDate.ToString("ddMMMyyyy").ToUpper & "bhav.csv")
             Dim m As New MemoryStream()
             e.Extract(m)
             zip.Dispose()
@@ -71,27 +71,27 @@ Public Class frmNSEFutures
         Return builder.ToString.Substring(0, builder.Length - 1)
     End Function
 
-    Private Sub AppendColumnNameBuilder(ByVal bulderNumber As Integer, ByVal builder As StringBuilder)
+    Private Sub AppendColumnNameBuilder(ByVal columnCode As Integer, ByVal builder As StringBuilder)
         ' A value outside 0 to 8 adds nothing, so a column slot holding such a value is skipped.
         ' Codes 1 and 2 both use {1}, with the date and time format; a code n from 3 to 8 uses
         ' {n-1}.
-        If bulderNumber = 0 Then
+        If columnCode = 0 Then
             builder.Append("{0}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 1 Then
+        ElseIf columnCode = 1 Then
             builder.Append("{1:" & My.Settings.eDateFormatString & "}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 2 Then
+        ElseIf columnCode = 2 Then
             builder.Append("{1:" & My.Settings.eTimeFormatString & "}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 3 Then
+        ElseIf columnCode = 3 Then
             builder.Append("{2}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 4 Then
+        ElseIf columnCode = 4 Then
             builder.Append("{3}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 5 Then
+        ElseIf columnCode = 5 Then
             builder.Append("{4}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 6 Then
+        ElseIf columnCode = 6 Then
             builder.Append("{5}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 7 Then
+        ElseIf columnCode = 7 Then
             builder.Append("{6}" & My.Settings.eDelimiter)
-        ElseIf bulderNumber = 8 Then
+        ElseIf columnCode = 8 Then
             builder.Append("{7}" & My.Settings.eDelimiter)
         Else : End If
     End Sub
@@ -159,34 +159,34 @@ Public Class frmNSEFutures
 
     Private Sub bwNseFutures_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles bwNseFutures.DoWork
         System.Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
-        Dim datasetbwNseFutures As files = CType(e.Argument, files)
-        Dim dwn_start As Date = datasetbwNseFutures.fileCreateStartDate
+        Dim settings As files = CType(e.Argument, files)
+        Dim day As Date = settings.fileCreateStartDate
 
         ' The range includes both ends. From the 1st to the 3rd gives n = 0 to 2, three days.
         ' Cancellation is checked only between days, so the day in progress always finishes.
-        For n As Integer = 0 To CInt(datasetbwNseFutures.fileCreateEndDate.Subtract(datasetbwNseFutures.fileCreateStartDate).Days)
+        For n As Integer = 0 To settings.fileCreateEndDate.Subtract(settings.fileCreateStartDate).Days
             If bwNseFutures.CancellationPending = True Then
                 e.Cancel = True
                 Exit Sub
             Else
-                bwNseFutures.ReportProgress(1, dwn_start.ToString("ddd, dd-MMM-yyyy"))
+                bwNseFutures.ReportProgress(1, day.ToString("ddd, dd-MMM-yyyy"))
                 ' The old file for the day is deleted first because the writer below opens in
                 ' append mode. Without this a rerun would duplicate the rows.
-                If File.Exists(datasetbwNseFutures.file_path & dwn_start.ToString("dd-MMM-yyyy") & datasetbwNseFutures.file_extension) Then
-                    File.Delete(datasetbwNseFutures.file_path & dwn_start.ToString("dd-MMM-yyyy") & datasetbwNseFutures.file_extension)
+                If File.Exists(settings.file_path & day.ToString("dd-MMM-yyyy") & settings.file_extension) Then
+                    File.Delete(settings.file_path & day.ToString("dd-MMM-yyyy") & settings.file_extension)
                 End If
-                DownloadProcess(dwn_start, datasetbwNseFutures)
-                dwn_start = dwn_start.AddDays(1)
+                DownloadProcess(day, settings)
+                day = day.AddDays(1)
             End If
         Next
     End Sub
 
-    Private Sub DownloadProcess(ByVal fileCreateStartdate As Date, ByVal fileDataForm As files)
+    Private Sub DownloadProcess(ByVal day As Date, ByVal settings As files)
         Dim response As HttpWebResponse = Nothing
         Try
             ' For 05-Mar-2013 the request is .../DERIVATIVES/2013/MAR/fo05MAR2013bhav.csv.zip.
             ' Days with no archive make GetResponse throw, and the Catch at the end logs them.
-            Dim req As HttpWebRequest = DirectCast(HttpWebRequest.Create("http://www.nseindia.com/content/historical/DERIVATIVES/" & fileCreateStartdate.Year.ToString & "/" & fileCreateStartdate.ToString("MMM").ToUpper() & "/fo" & fileCreateStartdate.ToString("ddMMMyyyy").ToUpper() & "bhav.csv.zip"), HttpWebRequest)
+            Dim req As HttpWebRequest = DirectCast(HttpWebRequest.Create("http://www.nseindia.com/content/historical/DERIVATIVES/" & day.Year.ToString & "/" & day.ToString("MMM").ToUpper() & "/fo" & day.ToString("ddMMMyyyy").ToUpper() & "bhav.csv.zip"), HttpWebRequest)
             response = DirectCast(req.GetResponse(), HttpWebResponse)
             Dim resStream As Stream = response.GetResponseStream()
             Dim data As Byte() = ReadResponse(resStream)
@@ -195,48 +195,48 @@ Public Class frmNSEFutures
             resStream.Dispose()
 
 
-            Dim LineFormPathData As String() = ExtractFileStream(data, fileCreateStartdate)
+            Dim lines As String() = ExtractFileStream(data, day)
             Dim readData As New List(Of structFuturesData)
-            ' tempdate ends as the earliest expiry, so it starts later than any expiry.
-            Dim tempdate As Date = Date.MaxValue
+            ' Starts later than any expiry, so that it ends as the earliest one.
+            Dim earliestExpiry As Date = Date.MaxValue
             ' Starts at 1 to skip the CSV header row.
-            For n As Integer = 1 To LineFormPathData.Length - 1
+            For n As Integer = 1 To lines.Length - 1
 
-                Dim FuturesArray As String() = LineFormPathData(n).Split(",")
+                Dim fields As String() = lines(n).Split(",")
                 ' Only rows with exactly 16 fields are read. The empty piece after the final LF
                 ' has one field and is skipped.
-                If FuturesArray.Length = 16 Then
+                If fields.Length = 16 Then
                     ' A non-numeric column 10 is logged as a holiday, and the rest of the file is
                     ' not read.
-                    If Not IsNumeric(FuturesArray(10)) Then
-                        Call Helper.HandleException(fileCreateStartdate, "Holiday")
+                    If Not IsNumeric(fields(10)) Then
+                        Call Helper.HandleException(day, "Holiday")
                         Exit For
                     End If
                     ' Rows whose column 10 count is zero are dropped.
-                    If CInt(FuturesArray(10).Trim) > 0 Then
-                        Dim structDataformList As New structFuturesData
+                    If CInt(fields(10).Trim) > 0 Then
+                        Dim row As New structFuturesData
 
-                        structDataformList.expiry_date = Date.Parse(FuturesArray(14).Trim)
-                        structDataformList.symbol = FuturesArray(1).Trim
-                        structDataformList.instrument = FuturesArray(0).Trim
-                        If FuturesArray(4).Trim = "CE" OrElse FuturesArray(4).Trim = "PE" Then
-                            structDataformList.option_typ = FuturesArray(4).Trim
-                        ElseIf FuturesArray(4).Trim = "OPTSTK" OrElse FuturesArray(4).Trim = "OPTIDX" Then
-                            structDataformList.option_typ = "OPTSTK"
+                        row.trade_date = Date.Parse(fields(14).Trim)
+                        row.symbol = fields(1).Trim
+                        row.instrument = fields(0).Trim
+                        If fields(4).Trim = "CE" OrElse fields(4).Trim = "PE" Then
+                            row.option_typ = fields(4).Trim
+                        ElseIf fields(4).Trim = "OPTSTK" OrElse fields(4).Trim = "OPTIDX" Then
+                            row.option_typ = "OPTSTK"
                         End If
-                        structDataformList.strick_prc = CDec(FuturesArray(3).Trim)
-                        structDataformList.Time = Date.Parse(FuturesArray(2).Trim)
+                        row.strike_prc = CDec(fields(3).Trim)
+                        row.expiry_date = Date.Parse(fields(2).Trim)
 
-                        structDataformList.open_price = CDec(FuturesArray(5).Trim)
-                        structDataformList.high_price = CDec(FuturesArray(6).Trim)
-                        structDataformList.low_price = CDec(FuturesArray(7).Trim)
-                        structDataformList.last_price = CDec(FuturesArray(9).Trim)
-                        structDataformList.no_of_contracts = CInt(FuturesArray(10).Trim)
-                        structDataformList.no_of_traded_contracts = CInt(FuturesArray(12).Trim)
+                        row.open_price = CDec(fields(5).Trim)
+                        row.high_price = CDec(fields(6).Trim)
+                        row.low_price = CDec(fields(7).Trim)
+                        row.last_price = CDec(fields(9).Trim)
+                        row.no_of_contracts = CInt(fields(10).Trim)
+                        row.no_of_traded_contracts = CInt(fields(12).Trim)
 
-                        readData.Add(structDataformList)
-                        If tempdate.CompareTo(Date.Parse(FuturesArray(2).Trim)) = 1 Then
-                            tempdate = Date.Parse(FuturesArray(2).Trim)
+                        readData.Add(row)
+                        If earliestExpiry.CompareTo(Date.Parse(fields(2).Trim)) = 1 Then
+                            earliestExpiry = Date.Parse(fields(2).Trim)
                         End If
                     End If
                 End If
@@ -244,32 +244,32 @@ Public Class frmNSEFutures
             response.Close()
             ' The file is named by day plus extension, e.g. "05-Mar-2013.csv". It opens in append
             ' mode, which is why the old file was removed first.
-            Dim writer As New StreamWriter(fileDataForm.file_path & fileCreateStartdate.ToString("dd-MMM-yyyy") & fileDataForm.file_extension, True)
-            If fileDataForm.append_header AndAlso fileDataForm.header_string <> String.Empty Then
-                writer.WriteLine(fileDataForm.header_string)
+            Dim writer As New StreamWriter(settings.file_path & day.ToString("dd-MMM-yyyy") & settings.file_extension, True)
+            If settings.append_header AndAlso settings.header_string <> String.Empty Then
+                writer.WriteLine(settings.header_string)
             End If
 
             For m As Integer = 0 To readData.Count - 1
-                Dim DateDiff As TimeSpan = readData(m).Time.Subtract(tempdate)
-                ' Rows on the same day as tempdate get the ":00" suffix. Rows 1 to 44 days after
-                ' it get ":30". Rows before it, or 45 or more days after it, are not written.
+                Dim DateDiff As TimeSpan = readData(m).expiry_date.Subtract(earliestExpiry)
+                ' Rows expiring on the day of earliestExpiry get the ":00" suffix. Rows 1 to 44 days
+                ' after it get ":30". Rows before it, or 45 or more days after it, are not written.
                 If DateDiff.Days = 0 Then
                     ' Only rows whose symbol equals one of these four values are written. All
                     ' other rows are read but dropped.
                     If readData(m).symbol = "IDFUT" OrElse readData(m).symbol = "CNXNIFTY" Then
-                        writer.WriteLine(String.Format(fileDataForm.Column_string, readData(m).expiry_date.ToString & ":00:00:00.000", readData(m).instrument, readData(m).Time, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
+                        writer.WriteLine(String.Format(settings.Column_string, readData(m).trade_date.ToString & ":00:00:00.000", readData(m).instrument, readData(m).expiry_date, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
                     ElseIf readData(m).symbol = "IDOPT" OrElse readData(m).symbol = "CNXOPT" Then
 
-                        writer.WriteLine(String.Format(fileDataForm.Column_string, readData(m).expiry_date.ToString & ":00:00:00.000" & readData(m).option_typ & "" & readData(m).strick_prc, readData(m).instrument, readData(m).Time, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
+                        writer.WriteLine(String.Format(settings.Column_string, readData(m).trade_date.ToString & ":00:00:00.000" & readData(m).option_typ & "" & readData(m).strike_prc, readData(m).instrument, readData(m).expiry_date, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
                     End If
-                ElseIf readData(m).Time.Subtract(tempdate).Days > 0 AndAlso readData(m).Time.Subtract(tempdate).Days < 45 Then
+                ElseIf readData(m).expiry_date.Subtract(earliestExpiry).Days > 0 AndAlso readData(m).expiry_date.Subtract(earliestExpiry).Days < 45 Then
 
                     If readData(m).symbol = "IDFUT" OrElse readData(m).symbol = "CNXNIFTY" Then
 
-                        writer.WriteLine(String.Format(fileDataForm.Column_string, readData(m).expiry_date.ToString & ":30:00:00.000", readData(m).instrument, readData(m).Time, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
+                        writer.WriteLine(String.Format(settings.Column_string, readData(m).trade_date.ToString & ":30:00:00.000", readData(m).instrument, readData(m).expiry_date, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
                     ElseIf readData(m).symbol = "IDOPT" OrElse readData(m).symbol = "CNXOPT" Then
 
-                        writer.WriteLine(String.Format(fileDataForm.Column_string, readData(m).expiry_date.ToString & ":30:00:00.000" & readData(m).option_typ & "" & readData(m).strick_prc, readData(m).instrument, readData(m).Time, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
+                        writer.WriteLine(String.Format(settings.Column_string, readData(m).trade_date.ToString & ":30:00:00.000" & readData(m).option_typ & "" & readData(m).strike_prc, readData(m).instrument, readData(m).expiry_date, readData(m).option_typ, readData(m).open_price, readData(m).high_price, readData(m).low_price, readData(m).last_price))
                     End If
                 End If
             Next
@@ -279,7 +279,7 @@ Public Class frmNSEFutures
         Catch ex As Exception
             ' Any failure for this day is logged with its date and does not stop the loop. A
             ' partly written file may remain.
-            Call Helper.HandleException(fileCreateStartdate, ex.Message)
+            Call Helper.HandleException(day, ex.Message)
         Finally
             ' A failed read of the archive leaves no connection held.
             If response IsNot Nothing Then response.Close()

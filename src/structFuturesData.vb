@@ -4,10 +4,10 @@
 Public Structure structFuturesData
     Public instrument As String
     Public symbol As String
-    Public expiry_date As Date
-    Public strick_prc As Decimal
+    Public trade_date As Date
+    Public strike_prc As Decimal
     Public option_typ As String
-    Public Time As Date
+    Public expiry_date As Date
     Public open_price As Decimal
     Public high_price As Decimal
     Public low_price As Decimal
