@@ -1,16 +1,15 @@
 ''' <summary>
-''' The settings of one MCX EOD run, handed to the worker. The trading date is the first day of
-''' the range and the commodity date its last.
+''' The settings of one MCX EOD run, handed to the worker.
 ''' </summary>
 Public Class QuoteData
     Private _headerFlag As Boolean
     Private _outputPath As String
-    Private _tradingDate As Date
+    Private _startDate As Date
     Private _fileExtention As String
     Private _outputFormat As String
     Private _headerString As String
-    Private _commodity As Date
-    Private _volumeDeliveryMode As Integer
+    Private _endDate As Date
+    Private _downloadMode As Integer
 
     Public Sub SetHeaderFlag(ByVal value As Boolean)
         _headerFlag = value
@@ -26,11 +25,11 @@ Public Class QuoteData
         Return _outputPath
     End Function
 
-    Public Sub SetTradingDate(ByVal value As Date)
-        _tradingDate = value
+    Public Sub SetStartDate(ByVal value As Date)
+        _startDate = value
     End Sub
-    Public Function GetTradingDate() As Date
-        Return _tradingDate
+    Public Function GetStartDate() As Date
+        Return _startDate
     End Function
 
     Public Sub SetFileExtention(ByVal value As String)
@@ -54,17 +53,17 @@ Public Class QuoteData
         Return _headerString
     End Function
 
-    Public Sub SetCommodity(ByVal value As Date)
-        _commodity = value
+    Public Sub SetEndDate(ByVal value As Date)
+        _endDate = value
     End Sub
-    Public Function GetCommodity() As Date
-        Return _commodity
+    Public Function GetEndDate() As Date
+        Return _endDate
     End Function
 
-    Public Sub SetVolumeDeliveryMode(ByVal value As Integer)
-        _volumeDeliveryMode = value
+    Public Sub SetDownloadMode(ByVal value As Integer)
+        _downloadMode = value
     End Sub
-    Public Function GetVolumeDeliveryMode() As Integer
-        Return _volumeDeliveryMode
+    Public Function GetDownloadMode() As Integer
+        Return _downloadMode
     End Function
 End Class

@@ -8,9 +8,9 @@ Public Class frmMCXEod
     Private _cookies As CookieContainer
     Private _baseUrl As String
 
-    Private Function GetHeaderString() As String
+    Private Function CreateColumnFormatString() As String
         Dim _strHeader As New StringBuilder
-        ' The order of these calls fixes the column order of the header line. Each My.Settings.eColumnN
+        ' The order of these calls fixes the column order of each row. Each My.Settings.eColumnN
         ' value picks which token goes in position N.
         AppendHeader(My.Settings.eColumn1, _strHeader)
         AppendHeader(My.Settings.eColumn2, _strHeader)
@@ -68,13 +68,11 @@ Public Class frmMCXEod
                 Dim _data As New QuoteData
                 _data.SetHeaderFlag(My.Settings.eAppendHeader)
                 _data.SetOutputPath(My.Settings.MCXEodPath)
-                ' The start picker goes into the trading date and the end picker into
-                ' SetCommodity. DoWork reads them back under these names.
-                _data.SetTradingDate(dtpMCXEodStart.Value)
+                _data.SetStartDate(dtpMCXEodStart.Value)
                 _data.SetFileExtention(My.Settings.eFileExtention)
-                _data.SetOutputFormat(GetHeaderString)
+                _data.SetOutputFormat(CreateColumnFormatString)
                 _data.SetHeaderString(My.Settings.eHeaderString)
-                _data.SetCommodity(dtpMCXEodEnd.Value)
+                _data.SetEndDate(dtpMCXEodEnd.Value)
                 If _data.GetOutputFormat() = String.Empty Then
                     MsgBox("Please select atleast one value for output file.")
                     Exit Sub
@@ -99,13 +97,13 @@ Public Class frmMCXEod
                     btnMCXEodDownload.Text = "Cancel"
                     rbMCXEodArchive.Enabled = False
                     rbMCXEodCurrent.Enabled = False
-                    _data.SetVolumeDeliveryMode(1)
+                    _data.SetDownloadMode(1)
                     bwMCXEod.RunWorkerAsync(_data)
                 ElseIf rbMCXEodArchive.Checked Then
                     btnMCXEodDownload.Text = "Cancel"
                     rbMCXEodArchive.Enabled = False
                     rbMCXEodCurrent.Enabled = False
-                    _data.SetVolumeDeliveryMode(2)
+                    _data.SetDownloadMode(2)
                     bwMCXEod.RunWorkerAsync(_data)
                 End If
             ElseIf btnMCXEodDownload.Text = "Cancel" Then
@@ -126,10 +124,10 @@ Public Class frmMCXEod
         Dim _archive As String
         ' Both modes use the same pair of URLs. Any other mode value ends the run before any
         ' request is made.
-        If _data.GetVolumeDeliveryMode = 1 Then
+        If _data.GetDownloadMode = 1 Then
             _current = "https://www.mcxccl.com/live/market_watch_lhs.php"
             _archive = "https://www.mcxccl.com/archives/market_watch_lhs.php"
-        ElseIf _data.GetVolumeDeliveryMode = 2 Then
+        ElseIf _data.GetDownloadMode = 2 Then
             _current = "https://www.mcxccl.com/live/market_watch_lhs.php"
             _archive = "https://www.mcxccl.com/archives/market_watch_lhs.php"
         Else
@@ -152,18 +150,18 @@ Public Class frmMCXEod
             MsgBox("No Date or Commodity Type Twist URL.", MsgBoxStyle.OkOnly)
             Exit Sub
         End If
-        Dim _i As Date = _data.GetTradingDate()
-        For x As Integer = 0 To _data.GetCommodity.Subtract(_data.GetTradingDate).Days
+        Dim day As Date = _data.GetStartDate()
+        For x As Integer = 0 To _data.GetEndDate.Subtract(_data.GetStartDate).Days
             If bwMCXEod.CancellationPending Then
                 e.Cancel = True
                 Exit Sub
             Else
-                bwMCXEod.ReportProgress(1, _i.ToString("dd-MMM-yyyy"))
+                bwMCXEod.ReportProgress(1, day.ToString("dd-MMM-yyyy"))
                 ' GetQuote opens the day file in append mode. Deleting it first keeps a rerun from
                 ' writing every row a second time.
-                If IO.File.Exists(_data.GetOutputPath & _i.ToString("yyyyMMdd") & _data.GetFileExtention) Then IO.File.Delete(_data.GetOutputPath & _i.ToString("yyyyMMdd") & _data.GetFileExtention)
-                GetQuote(_current, _archive, _i, type_url, date_url, _data)
-                _i = _i.AddDays(1)
+                If IO.File.Exists(_data.GetOutputPath & day.ToString("yyyyMMdd") & _data.GetFileExtention) Then IO.File.Delete(_data.GetOutputPath & day.ToString("yyyyMMdd") & _data.GetFileExtention)
+                GetQuote(_current, _archive, day, type_url, date_url, _data)
+                day = day.AddDays(1)
             End If
         Next
     End Sub
