@@ -4,10 +4,10 @@
 ''' </summary>
 Public Class SymbolSettings
     Public Property AppendHeader As Boolean
-    Public Property HeaderStartDate As Date
-    Public Property HeaderEndDate As Date
+    Public Property StartDate As Date
+    Public Property EndDate As Date
     Public Property Extension As String
-    Public Property Header As String
+    Public Property ColumnFormatString As String
     Public Property HeaderString As String
     Public Property OutFolder As String
     Public Property CurrentProcess As Integer

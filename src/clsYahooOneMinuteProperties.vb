@@ -6,7 +6,7 @@ Public Class clsYahooOneMinuteProperties
     Public Property FileExtention As String
     Public Property FilterData As Boolean
     Public Property TimeFilter As Date
-    Public Property ColumnHeader As String
+    Public Property ColumnFormatString As String
     Public Property HeaderString As String
     Public Property TimeFrame As Integer
     Public Property YahooPath As String

@@ -10,7 +10,7 @@ Public Class frmNseEod
     ''' hold values outside 0 to 8, the delimiter "," gives "{0},{2},{5}". With no slot in 0 to 8
     ''' the result is empty.
     ''' </summary>
-    Private Function CreateHeaderString() As String
+    Private Function CreateColumnFormatString() As String
         Dim sb As New System.Text.StringBuilder
         AppendCsvConfig(My.Settings.eColumn1, sb)
         AppendCsvConfig(My.Settings.eColumn2, sb)
@@ -68,15 +68,15 @@ Public Class frmNseEod
             If btnDownload.Text = "Download" Then
                 Dim ss As New SymbolSettings
                 ss.AppendHeader = My.Settings.eAppendHeader
-                ss.HeaderEndDate = dtpNseEndDate.Value
+                ss.EndDate = dtpNseEndDate.Value
                 ss.Extension = My.Settings.eFileExtention
-                ss.Header = CreateHeaderString()
+                ss.ColumnFormatString = CreateColumnFormatString()
                 ss.HeaderString = My.Settings.eHeaderString
-                ss.HeaderStartDate = dtpNSEStartDate.Value
+                ss.StartDate = dtpNSEStartDate.Value
 
 
                 ss.OutFolder = My.Settings.NseEodPath
-                If ss.Header = String.Empty Then
+                If ss.ColumnFormatString = String.Empty Then
                     MsgBox("Output mode is file but output folder path is not set")
                     Exit Sub
                 ElseIf ss.OutFolder = String.Empty Then
@@ -126,10 +126,10 @@ Public Class frmNseEod
         System.Threading.Thread.CurrentThread.CurrentCulture = Helper.GetIndiaCurrentCulture
         Dim ss As SymbolSettings = e.Argument
         If ss.CurrentProcess = 1 Then
-            Dim dt As Date = ss.HeaderStartDate
+            Dim dt As Date = ss.StartDate
             ' The loop is inclusive of both dates. With equal times of day, a start on the 1st and
             ' an end on the 3rd gives Days = 2, so three dates are fetched.
-            For i As Integer = 0 To ss.HeaderEndDate.Subtract(ss.HeaderStartDate).Days
+            For i As Integer = 0 To ss.EndDate.Subtract(ss.StartDate).Days
                 If bwNseEod.CancellationPending = True Then
                     e.Cancel = True
                     Exit For
@@ -173,7 +173,7 @@ Public Class frmNseEod
     Private Sub PopulateFromNseEodCsv(ByVal sStockSymbol As String, ByVal ss As SymbolSettings)
         ' Dots in the symbol are sent as %26, an encoded ampersand. ContentLength uses the
         ' character count, which equals the byte count only while the body is all ASCII.
-        Dim sInput As String = "s=" + sStockSymbol.Replace(".", "%26").ToUpper + "&s_date=" + ss.HeaderStartDate.ToString("dd-MM-yyyy") + "&d_date=" + ss.HeaderEndDate.ToString("dd-MM-yyyy") + "&g=d"
+        Dim sInput As String = "s=" + sStockSymbol.Replace(".", "%26").ToUpper + "&s_date=" + ss.StartDate.ToString("dd-MM-yyyy") + "&d_date=" + ss.EndDate.ToString("dd-MM-yyyy") + "&g=d"
         Dim cookieJar As New CookieContainer()
         Dim resp As HttpWebResponse = Nothing
         Dim sr As System.IO.StreamReader = Nothing
@@ -202,7 +202,7 @@ Public Class frmNseEod
         End Try
         Try
             ' This request reuses cookieJar, so it must run after the POST above.
-            Dim req As HttpWebRequest = WebRequest.Create("http://www.nseindia.com/content/nseeod/eod_combineDataFiles.csv?symbol=" + sStockSymbol.Replace(".", "%26").ToUpper + "&dateRange=" + ss.HeaderStartDate.ToString("dd-MM-yyyy") + "," + ss.HeaderEndDate.ToString("dd-MM-yyyy") + "&dataType=EQUITY&series=EQ&format=Source")
+            Dim req As HttpWebRequest = WebRequest.Create("http://www.nseindia.com/content/nseeod/eod_combineDataFiles.csv?symbol=" + sStockSymbol.Replace(".", "%26").ToUpper + "&dateRange=" + ss.StartDate.ToString("dd-MM-yyyy") + "," + ss.EndDate.ToString("dd-MM-yyyy") + "&dataType=EQUITY&series=EQ&format=Source")
             req.CookieContainer = cookieJar
             resp = req.GetResponse
             sr = New System.IO.StreamReader(resp.GetResponseStream)
@@ -236,9 +236,9 @@ Public Class frmNseEod
                 End If
 
                 ' Arguments are always passed in the order symbol, date, open, high, low, close,
-                ' volume, open interest (always 0), so index n in ss.Header takes the nth of
-                ' these, counting from 0.
-                sw.WriteLine(String.Format(ss.Header, sStockSymbol.Replace(".", String.Empty).ToUpper, qb.Date, qb.Open, qb.High, qb.Low, qb.Close, qb.Volume, 0))
+                ' volume, open interest (always 0), so index n in ss.ColumnFormatString takes the
+                ' nth of these, counting from 0.
+                sw.WriteLine(String.Format(ss.ColumnFormatString, sStockSymbol.Replace(".", String.Empty).ToUpper, qb.Date, qb.Open, qb.High, qb.Low, qb.Close, qb.Volume, 0))
             End While
             resp.Close()
             sr.Close()
@@ -289,14 +289,14 @@ Public Class frmNseEod
 
             Dim r() As String = GetZip(by, dt)
 
-            Dim qb As New AdvanceDecline
+            Dim breadth As New AdvanceDecline
             Dim dicSort As New SortedList(Of String, QuoteBar)
             ' Index 0 is the header row. Lines are split on Lf only, so fields are trimmed. Rows
             ' without exactly 12 fields, such as the empty line after the last Lf, are skipped.
             For i As Integer = 1 To r.Length - 1
                 Dim a() As String = r(i).Split(","c)
                 If a.Length = 12 Then
-                    If a(1) = Constants.cNRecord1 OrElse a(1) = Constants.cNRecord2 Then
+                    If a(1) = Constants.cSeriesEQ OrElse a(1) = Constants.cSeriesBE Then
                         Dim qb1 As New QuoteBar
                         qb1.Symbol = a(0).Trim.ToUpper
                         qb1.Date = Date.Parse(a(10).Trim)
@@ -306,11 +306,11 @@ Public Class frmNseEod
                         qb1.Low = CType(a(4).Trim, Decimal)
                         qb1.Close = CType(a(5).Trim, Decimal)
                         qb1.Volume = CType(a(8).Trim, Integer)
-                        ' For a duplicate symbol, a cNRecord1 row replaces the stored row. The
+                        ' For a duplicate symbol, a cSeriesEQ row replaces the stored row. The
                         ' advance and decline count is taken only once per symbol, from the first
                         ' row seen.
                         If dicSort.ContainsKey(qb1.Symbol) Then
-                            If a(1).Trim = Constants.cNRecord1 Then
+                            If a(1).Trim = Constants.cSeriesEQ Then
                                 dicSort.Remove(qb1.Symbol)
                                 dicSort.Add(qb1.Symbol, qb1)
                             End If
@@ -320,11 +320,11 @@ Public Class frmNseEod
                             ' with closes above, below and equal give Advances 1, Declines 1,
                             ' Unchanged 1.
                             If CType(a(5).Trim, Decimal) > CType(a(7).Trim, Decimal) Then
-                                qb.Advances += 1
+                                breadth.Advances += 1
                             ElseIf CType(a(5).Trim, Decimal) < CType(a(7).Trim, Decimal) Then
-                                qb.Declines += 1
+                                breadth.Declines += 1
                             Else
-                                qb.UnChanged += 1
+                                breadth.UnChanged += 1
                             End If
                         End If
                     End If
@@ -338,30 +338,30 @@ Public Class frmNseEod
                 Dim qb1 As New QuoteBar
                 qb1.Symbol = "Advances"
                 qb1.Date = dt
-                qb1.Open = qb.Advances
-                qb1.High = qb.Advances
-                qb1.Low = qb.Advances
-                qb1.Close = qb.Advances
+                qb1.Open = breadth.Advances
+                qb1.High = breadth.Advances
+                qb1.Low = breadth.Advances
+                qb1.Close = breadth.Advances
                 qb1.Volume = 0
                 dicSort.Add("Advances", qb1)
 
                 qb1 = New QuoteBar
                 qb1.Symbol = "Declines"
                 qb1.Date = dt
-                qb1.Open = qb.Declines
-                qb1.High = qb.Declines
-                qb1.Low = qb.Declines
-                qb1.Close = qb.Declines
+                qb1.Open = breadth.Declines
+                qb1.High = breadth.Declines
+                qb1.Low = breadth.Declines
+                qb1.Close = breadth.Declines
                 qb1.Volume = 0
                 dicSort.Add("Declines", qb1)
 
                 qb1 = New QuoteBar
                 qb1.Symbol = "Unchanged"
                 qb1.Date = dt
-                qb1.Open = qb.UnChanged
-                qb1.High = qb.UnChanged
-                qb1.Low = qb.UnChanged
-                qb1.Close = qb.UnChanged
+                qb1.Open = breadth.UnChanged
+                qb1.High = breadth.UnChanged
+                qb1.Low = breadth.UnChanged
+                qb1.Close = breadth.UnChanged
                 qb1.Volume = 0
                 dicSort.Add("Unchanged", qb1)
 
@@ -372,7 +372,7 @@ Public Class frmNseEod
                 End If
                 While e.MoveNext
                     Dim q As QuoteBar = CType(e.Value, QuoteBar)
-                    sw.WriteLine(String.Format(ss.Header, q.Symbol, q.Date, q.Open, q.High, q.Low, q.Close, q.Volume, 0))
+                    sw.WriteLine(String.Format(ss.ColumnFormatString, q.Symbol, q.Date, q.Open, q.High, q.Low, q.Close, q.Volume, 0))
                 End While
                 sw.Close()
                 sw.Dispose()

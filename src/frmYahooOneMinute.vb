@@ -10,7 +10,7 @@ Public Class frmYahooOneMinute
 
 #Region "adders"
 
-    Private Function BuildColumnHeader() As String
+    Private Function CreateColumnFormatString() As String
         Dim hData As New System.Text.StringBuilder
 
         BuildHeader(My.Settings.iColumn1, hData)
@@ -71,11 +71,11 @@ Public Class frmYahooOneMinute
             cProps.FileExtention = My.Settings.iFileExtention
             cProps.FilterData = My.Settings.iFilterData
             cProps.TimeFilter = My.Settings.iFilterDataTime
-            cProps.ColumnHeader = BuildColumnHeader()
+            cProps.ColumnFormatString = CreateColumnFormatString()
             cProps.HeaderString = My.Settings.iHeaderString
 
-            ' Checked before the path checks: an empty header means no known column was chosen.
-            If cProps.ColumnHeader = String.Empty Then
+            ' Checked before the path checks: an empty format means no known column was chosen.
+            If cProps.ColumnFormatString = String.Empty Then
                 MsgBox("Please insure PreSets have been selected.", MsgBoxStyle.OkOnly)
                 Exit Sub
             End If
@@ -284,7 +284,7 @@ Public Class frmYahooOneMinute
                     If _currentTime >= _firstBarTimeOfDay Then
                         ' Format arguments are indexed 0 ticker, 1 timestamp, 2 open, 3 high, 4
                         ' low, 5 close, 6 volume.
-                        sWriter.WriteLine(String.Format(dProps.ColumnHeader, TickerSymbol, ocq.TimeStamp, ocq.dOpen, ocq.dHigh, ocq.dLow, ocq.dClose, ocq.lVolume))
+                        sWriter.WriteLine(String.Format(dProps.ColumnFormatString, TickerSymbol, ocq.TimeStamp, ocq.dOpen, ocq.dHigh, ocq.dLow, ocq.dClose, ocq.lVolume))
                     End If
                 End If
             End While
