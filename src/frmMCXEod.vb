@@ -12,14 +12,14 @@ Public Class frmMCXEod
         Dim _strHeader As New StringBuilder
         ' The order of these calls fixes the column order of each row. Each My.Settings.eColumnN
         ' value picks which token goes in position N.
-        AppendHeader(My.Settings.eColumn1, _strHeader)
-        AppendHeader(My.Settings.eColumn2, _strHeader)
-        AppendHeader(My.Settings.eColumn3, _strHeader)
-        AppendHeader(My.Settings.eColumn4, _strHeader)
-        AppendHeader(My.Settings.eColumn5, _strHeader)
-        AppendHeader(My.Settings.eColumn6, _strHeader)
-        AppendHeader(My.Settings.eColumn7, _strHeader)
-        AppendHeader(My.Settings.eColumn8, _strHeader)
+        AppendColumnName(My.Settings.eColumn1, _strHeader)
+        AppendColumnName(My.Settings.eColumn2, _strHeader)
+        AppendColumnName(My.Settings.eColumn3, _strHeader)
+        AppendColumnName(My.Settings.eColumn4, _strHeader)
+        AppendColumnName(My.Settings.eColumn5, _strHeader)
+        AppendColumnName(My.Settings.eColumn6, _strHeader)
+        AppendColumnName(My.Settings.eColumn7, _strHeader)
+        AppendColumnName(My.Settings.eColumn8, _strHeader)
         ' Empty when no column is chosen. Otherwise cuts off the delimiter left after the last
         ' field, so with delimiter ";" the text "{0};{2};" becomes "{0};{2}".
         If _strHeader.Length = 0 Then Return String.Empty
@@ -31,7 +31,7 @@ Public Class frmMCXEod
     ''' take the date, with the date and time format, and n from 3 to 8 takes {n-1}. Any other
     ''' value appends nothing, so that column is left out.
     ''' </summary>
-    Private Sub AppendHeader(ByVal value As Integer, ByVal header As StringBuilder)
+    Private Sub AppendColumnName(ByVal value As Integer, ByVal header As StringBuilder)
         If value = 0 Then
             header.Append("{0}" & My.Settings.eDelimiter)
         ElseIf value = 1 Then

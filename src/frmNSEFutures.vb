@@ -55,23 +55,23 @@ Public Class frmNSEFutures
 #Region "Download Date selection"
 
     'declaration for formatting the file which appends the header and column selected
-    Private Function AppendColumnName() As String
+    Private Function CreateColumnFormatString() As String
         Dim builder As New StringBuilder
-        AppendColumnNameBuilder(My.Settings.eColumn1, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn2, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn3, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn4, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn5, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn6, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn7, builder)
-        AppendColumnNameBuilder(My.Settings.eColumn8, builder)
+        AppendColumnName(My.Settings.eColumn1, builder)
+        AppendColumnName(My.Settings.eColumn2, builder)
+        AppendColumnName(My.Settings.eColumn3, builder)
+        AppendColumnName(My.Settings.eColumn4, builder)
+        AppendColumnName(My.Settings.eColumn5, builder)
+        AppendColumnName(My.Settings.eColumn6, builder)
+        AppendColumnName(My.Settings.eColumn7, builder)
+        AppendColumnName(My.Settings.eColumn8, builder)
         If builder.Length = 0 Then Return String.Empty
         ' Only the last character is dropped, so this assumes a one-character delimiter. With
         ' columns 5 and 8 and "," the result is "{4},{7}".
         Return builder.ToString.Substring(0, builder.Length - 1)
     End Function
 
-    Private Sub AppendColumnNameBuilder(ByVal columnCode As Integer, ByVal builder As StringBuilder)
+    Private Sub AppendColumnName(ByVal columnCode As Integer, ByVal builder As StringBuilder)
         ' A value outside 0 to 8 adds nothing, so a column slot holding such a value is skipped.
         ' Codes 1 and 2 both use {1}, with the date and time format; a code n from 3 to 8 uses
         ' {n-1}.
@@ -115,7 +115,7 @@ Public Class frmNSEFutures
             .file_path = My.Settings.NseFuturesPath
             .fileCreateEndDate = dtpNseFuturesEnd.Value
             .file_extension = My.Settings.eFileExtention
-            .Column_string = AppendColumnName()
+            .Column_string = CreateColumnFormatString()
             .header_string = My.Settings.eHeaderString
             .fileCreateStartDate = dtpNseFuturesStart.Value
 

@@ -13,14 +13,14 @@ Public Class frmYahooOneMinute
     Private Function CreateColumnFormatString() As String
         Dim hData As New System.Text.StringBuilder
 
-        BuildHeader(My.Settings.iColumn1, hData)
-        BuildHeader(My.Settings.iColumn2, hData)
-        BuildHeader(My.Settings.iColumn3, hData)
-        BuildHeader(My.Settings.iColumn4, hData)
-        BuildHeader(My.Settings.iColumn5, hData)
-        BuildHeader(My.Settings.iColumn6, hData)
-        BuildHeader(My.Settings.iColumn7, hData)
-        BuildHeader(My.Settings.iColumn8, hData)
+        AppendColumnName(My.Settings.iColumn1, hData)
+        AppendColumnName(My.Settings.iColumn2, hData)
+        AppendColumnName(My.Settings.iColumn3, hData)
+        AppendColumnName(My.Settings.iColumn4, hData)
+        AppendColumnName(My.Settings.iColumn5, hData)
+        AppendColumnName(My.Settings.iColumn6, hData)
+        AppendColumnName(My.Settings.iColumn7, hData)
+        AppendColumnName(My.Settings.iColumn8, hData)
 
         If hData.Length = 0 Then Return String.Empty
         ' Removes the delimiter appended after the last column. The result is empty when no column
@@ -32,7 +32,7 @@ Public Class frmYahooOneMinute
     ''' arguments are 0 ticker, 1 timestamp, 2 open, 3 high, 4 low, 5 close, 6 volume; codes 1 and
     ''' 2 both use {1}, with the date and time format respectively.
     ''' </summary>
-    Private Sub BuildHeader(ByVal iC As Integer, ByVal hD As System.Text.StringBuilder)
+    Private Sub AppendColumnName(ByVal iC As Integer, ByVal hD As System.Text.StringBuilder)
         If iC = 0 Then
             hD.Append("{0}" & IntradayDelimiter())
         ElseIf iC = 1 Then
