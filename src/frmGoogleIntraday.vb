@@ -279,13 +279,6 @@ Public Class frmGoogleIntraday
                 End If
 
             End While
-
-            response.Close()
-            reader.Close()
-            reader.Dispose()
-            writer.Close()
-            writer.Dispose()
-
         Catch ex As Exception
             ' A failure for one symbol is logged and the caller moves on to the next symbol.
             Helper.HandleException(sSymbol, ex.Message)

@@ -241,7 +241,6 @@ Public Class frmNSEFutures
                     End If
                 End If
             Next
-            response.Close()
             ' The file is named by day plus extension, e.g. "05-Mar-2013.csv". It opens in append
             ' mode, which is why the old file was removed first.
             Dim writer As New StreamWriter(settings.file_path & day.ToString("dd-MMM-yyyy") & settings.file_extension, True)

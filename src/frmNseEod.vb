@@ -240,14 +240,6 @@ Public Class frmNseEod
                 ' nth of these, counting from 0.
                 sw.WriteLine(String.Format(ss.ColumnFormatString, sStockSymbol.Replace(".", String.Empty).ToUpper, qb.Date, qb.Open, qb.High, qb.Low, qb.Close, qb.Volume, 0))
             End While
-            resp.Close()
-            sr.Close()
-            sr.Dispose()
-            sw.Dispose()
-            sw.Close()
-            resp.Close()
-            sr.Close()
-            sr.Dispose()
         Catch ex As Exception
             Helper.HandleException(sStockSymbol, ex.Message)
         Finally

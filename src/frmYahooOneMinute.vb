@@ -288,11 +288,6 @@ Public Class frmYahooOneMinute
                     End If
                 End If
             End While
-            _getQuotesResponse.Close()
-            srdrOne.Close()
-            srdrOne.Dispose()
-            sWriter.Close()
-            sWriter.Dispose()
         Catch ex As Exception
             ' Logs the failure and moves on to the next ticker.
             Helper.HandleException(TickerSymbol, ex.Message)
